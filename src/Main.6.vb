@@ -1,0 +1,679 @@
+Imports System.Threading
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text
+Imports System.Security
+
+Partial Public Class Main
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Background check that the selected ARVIGO shares the computer's first three address octets
+    ''' before the DSP address is read; getDSPIP runs only when they match.
+    ''' </summary>
+    Private Sub BWGetIPDSP_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        AppendTextBoxes(tbIPDSPSet, "")
+        Application.DoEvents()
+        'Check if ARVIGO is in same network as the computer
+        If Multinetwork = True Then
+            ' The octets are compared as text, so "010" and "10" count as different. An address
+            ' with fewer than three dot-separated parts throws on the index.
+            IPArvigoArray = IPArvigo.Split(".")
+            IPArray = IP.Split(".")
+            If IPArray(0) = IPArvigoArray(0) Then
+                If IPArray(1) = IPArvigoArray(1) Then
+                    If IPArray(2) = IPArvigoArray(2) Then
+                        WrongAdapater = False
+                        getDSPIP()
+                    Else
+                        WrongAdapater = True
+                    End If
+                Else
+                    WrongAdapater = True
+                End If
+            Else
+                WrongAdapater = True
+            End If
+        Else
+            ' With a single adapter, every IPv4 address of the host overwrites IP in turn, so the
+            ' last one in AddressList is the one compared.
+            Dim ipHostInfo As IPHostEntry = Dns.GetHostEntry(Dns.GetHostName())
+            Dim hostAddress As IPAddress
+            For Each hostAddress In ipHostInfo.AddressList
+                ' Both sides render as "InterNetwork", so this keeps IPv4 entries and skips IPv6
+                ' ones.
+                If hostAddress.AddressFamily.ToString() = System.Net.Sockets.ProtocolFamily.InterNetwork.ToString() Then
+                    IP = hostAddress.ToString()
+                End If
+            Next hostAddress
+            IPArvigoArray = IPArvigo.Split(".")
+            IPArray = IP.Split(".")
+            If IPArray(0) = IPArvigoArray(0) Then
+                If IPArray(1) = IPArvigoArray(1) Then
+                    If IPArray(2) = IPArvigoArray(2) Then
+                        WrongAdapater = False
+                        getDSPIP()
+                    Else
+                        WrongAdapater = True
+                    End If
+                Else
+                    WrongAdapater = True
+                End If
+            Else
+                WrongAdapater = True
+            End If
+        End If
+        ' Only the mismatch case reports anything here; a match has already gone on to getDSPIP
+        ' above.
+        If WrongAdapater = True Then
+            If Multinetwork = True Then
+                MsgBox("The selected ARVIGO is either in the wrong IP-range or you've selected the wrong Network adapter.", MsgBoxStyle.Critical, "Wrong IP-range!")
+            Else
+                MsgBox("The selected ARVIGO is in the wrong IP-range! Please set the IP-address in the same IP-range as your computer.", MsgBoxStyle.Critical, "Wrong IP-range!")
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' Resets the shared progress state (timer, bar, counter) so the next operation starts the bar
+    ''' from zero.
+    ''' </summary>
+    Private Sub BWGetIPDSP_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        BWGetIPDSP.CancelAsync()
+        ActivateButtons()
+        Timer3.Enabled = False
+        pbProgressBar.Value = 0
+        time = 0
+        MSARVIGOSetup.Enabled = True
+
+    End Sub
+
+    Private Sub Timer3_Tick(sender As System.Object, e As System.EventArgs)
+        ' Advances one step per tick. When the bar reaches 100 the timer stops and the bar drops
+        ' back to 0 instead of exceeding its top value.
+        time = time + 1
+        pbProgressBar.Value = time
+        If pbProgressBar.Value = 100 Then
+            Timer3.Enabled = False
+            pbProgressBar.Value = 0
+            time = 0
+        End If
+    End Sub
+    Private Sub btnConnect_Click(sender As System.Object, e As System.EventArgs) Handles btnConnect.Click
+        ' Controls stay locked while the connect worker runs. Only the mismatch branch below
+        ' unlocks them here.
+        ControlBox = False
+        MSNetworkSetup.Enabled = False
+        time = 0
+        btnSearchArvigo.Enabled = False
+        lbARVIGO.Enabled = False
+        btnConnect.Enabled = False
+        btnIdentify.Enabled = False
+        If Multinetwork = True Then
+            IPArvigoArray = IPArvigo.Split(".")
+            IPArray = IP.Split(".")
+            If IPArray(0) = IPArvigoArray(0) Then
+                If IPArray(1) = IPArvigoArray(1) Then
+                    If IPArray(2) = IPArvigoArray(2) Then
+                        WrongAdapater = False
+                        TimerConnect.Enabled = True
+                        BWConnect.RunWorkerAsync()
+                    Else
+                        WrongAdapater = True
+                    End If
+                Else
+                    WrongAdapater = True
+                End If
+            Else
+                WrongAdapater = True
+            End If
+        Else
+            Dim ipHostInfo As IPHostEntry = Dns.GetHostEntry(Dns.GetHostName())
+            Dim hostAddress As IPAddress
+            For Each hostAddress In ipHostInfo.AddressList
+                If hostAddress.AddressFamily.ToString() = System.Net.Sockets.ProtocolFamily.InterNetwork.ToString() Then
+                    IP = hostAddress.ToString()
+                End If
+            Next hostAddress
+            IPArvigoArray = IPArvigo.Split(".")
+            IPArray = IP.Split(".")
+            If IPArray(0) = IPArvigoArray(0) Then
+                If IPArray(1) = IPArvigoArray(1) Then
+                    If IPArray(2) = IPArvigoArray(2) Then
+                        WrongAdapater = False
+                        TimerConnect.Enabled = True
+                        BWConnect.RunWorkerAsync()
+                    Else
+                        WrongAdapater = True
+                    End If
+                Else
+                    WrongAdapater = True
+                End If
+            Else
+                WrongAdapater = True
+            End If
+        End If
+        If WrongAdapater = True Then
+            If Multinetwork = True Then
+                MsgBox("The selected ARVIGO is either in the wrong IP-range or you've selected the wrong Network adapter on the Network setup page.", MsgBoxStyle.Critical, "Wrong IP-range!")
+            Else
+                MsgBox("The selected ARVIGO is in the wrong IP-range! Please set the IP-address in the same IP-range as your computer.", MsgBoxStyle.Critical, "Wrong IP-range!")
+            End If
+            ' Undo every lock set at the top and clear the flag, so a later attempt starts from
+            ' the unlocked state.
+            ControlBox = True
+            MSNetworkSetup.Enabled = True
+            WrongAdapater = False
+            btnSearchArvigo.Enabled = True
+            lbARVIGO.Enabled = True
+            btnConnect.Enabled = True
+            btnIdentify.Enabled = True
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' Points the DSP at this computer (IPDSP = IP), then continues on the tnSocket left open by
+    ''' setnewDSPIP for older units, or reconnects on port 250 for newer ones.
+    ''' </summary>
+    Private Sub BWConnect_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BWConnect.DoWork
+        Dim HostName As String = Dns.GetHostName
+        ' The address written into the device as the DSP target is the computer's own address
+        ' chosen above.
+        IPDSP = IP
+        success = setnewDSPIP()
+        If success = True Then
+            If NewZenroDex = False Then
+                Dim existingIP As String = ""
+                ' This needs tnSocket still connected. setnewDSPIP closes it only for the newer
+                ' unit, which does not take this branch.
+                existingIP = tnSocket.RemoteEndPoint.ToString
+                Dim foundIP As Integer = InStr(existingIP, ":")
+                ' InStr is 1-based. If the address text is 12 characters followed by ":9999",
+                ' InStr returns 13 and Substring(0, 12) keeps just the address.
+                existingIP = existingIP.Substring(0, foundIP - 1)
+                If IPArvigo = existingIP Then
+                    ' The UDP port is bound only once per session, because a second UdpClient on
+                    ' 48630 in the same process fails to bind.
+                    If Connected = False Then
+                        'Open Sockets
+                        receivePoint = New IPEndPoint(IPAddress.Any, 48630)
+                        client = New UdpClient(48630)
+                    End If
+                    Connected = True
+                    'Open Setup in DSP
+                    ConvertandSendUDP(StartCommunication)
+                    ' The sleeps keep the three steps in order: start, open setup, then read the
+                    ' firmware version.
+                    Thread.Sleep(200)
+                    ConvertandSendUDP(OpenSetup)
+                    Thread.Sleep(200)
+                    success = GetFWVersion()
+                    If success = False Then
+                        WrongDevice = True
+                    Else
+                        WrongDevice = False
+                    End If
+                Else
+                    MsgBox("The wrong ARVIGO is connected! Please reconfigure the ARVIGO with the IP " & existingIP & "! Always click on disconnect before removing the ARVIGO!", MsgBoxStyle.Critical, "Wrong ARVIGO connected!")
+                    success = False
+                End If
+                ' On any failure here the connect timer stops and the search, connect and identify
+                ' buttons come back.
+                If success = False Then
+                    BWClient.CancelAsync()
+                    TimerConnect.Enabled = False
+                    AppendButtons(btnSearchArvigo, True)
+                    AppendButtons(btnConnect, True)
+                    AppendButtons(btnIdentify, True)
+                End If
+
+            Else
+                If NewZenroDex = True Then
+                    'Open Sockets
+Connectagain:          Connected = True
+                    ' Retry target. Each pass reconnects on port 250 and repeats both commands
+                    ' until the firmware reply is accepted.
+                    Connect(IPArvigo, "250")
+                    Thread.Sleep(200)
+                    'Get FW Version
+                    Command = OpenSetup + ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(300)
+                    returndata = ""
+                    ' The reply is read only after the fixed sleep, so data arriving later is not
+                    ' read here. returndata keeps only the last read, built from the whole buffer,
+                    ' including bytes left from earlier, longer reads.
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                ' The listed byte values become spaces (32) so the reply can be
+                                ' searched and split as plain text.
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    Command = GetFW + ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(300)
+                    returndata = ""
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    ' Only the text before the first carriage return is passed on as the firmware
+                    ' version.
+                    Dim returndata2() As String = returndata.Split(ChrW(13))
+                    success = FWVersionAuswerten(returndata2(0))
+                    If success = False Then
+                        ' There is no retry limit. The socket is closed only once the version is
+                        ' accepted.
+                        GoTo Connectagain
+                    Else
+                        tnSocket.Close()
+                    End If
+                End If
+            End If
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' Writes IPDSP and the chosen port into the ARVIGO over the console on port 9999. Returns
+    ''' False if any step throws, otherwise True.
+    ''' </summary>
+    Function setnewDSPIP()
+        Dim subSplit(3) As String
+        DeactivateButtons()
+        Try
+            ' IPDSP must have four dot-separated parts. A shorter value throws on the octet sends,
+            ' and the Catch then returns False.
+            subSplit = Split(IPDSP, ".")
+            Connect(IPArvigo, "9999")
+            SendCr9999()
+            Thread.Sleep(500)
+            Dim found As Integer
+            ' This relies on returndata holding the console reply read after SendCr9999. Finding
+            ' this text marks the unit as the newer type.
+            Dim searchString As String = "Port 00250"
+            found = returndata.IndexOf(searchString)
+            If found = -1 Then
+                NewZenroDex = False
+            Else
+                NewZenroDex = True
+            End If
+
+            If NewZenroDex = False Then
+                ' Values below are sent in a fixed order, with no check of the prompt text. The
+                ' number of SendCr9999 calls and the order of the sends must stay as they are.
+                Command = "1" & ChrW(13)
+                SendBytes = Encoding.ASCII.GetBytes(Command)
+                tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                Thread.Sleep(1000)
+                returndata = ""
+                Do While tnSocket.Available > 0
+                    tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                    For i As Integer = 0 To 10000 Step 1
+                        Select Case inStream(i)
+                            Case Is = 0, 1, 3, 255, 251
+                                inStream(i) = 32
+                        End Select
+                    Next
+                    returndata = Encoding.ASCII.GetString(inStream)
+                Loop
+                found = InStr(returndata, "Remote IP Adr: ")
+                If found = 0 Then
+                    ' Without the expected label the whole sequence starts over on a new
+                    ' connection. Its result is not used here.
+                    setnewDSPIP()
+                Else
+                    If IPDSPchanged = False Then
+                        ' found is 1-based, so found + 14 is the 0-based index just past the
+                        ' 15-character "Remote IP Adr: ". The Split then keeps only the text
+                        ' before the first comma.
+                        IPDSPSetold = returndata.Substring(found + 14, returndata.IndexOf(", P")).Trim
+                        IPDSPSetold = IPDSPSetold.Split(",")(0)
+                    End If
+                End If
+                ' After these seven steps the four octets of IPDSP follow, one per line.
+                For i = 1 To 7
+                    SendCr9999()
+                Next
+                Command = subSplit(0) & ChrW(13)
+                SendBytes = Encoding.ASCII.GetBytes(Command)
+                tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                Thread.Sleep(200)
+                returndata = ""
+                Do While tnSocket.Available > 0
+                    tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                    For i As Integer = 0 To 10000 Step 1
+                        Select Case inStream(i)
+                            Case Is = 0, 1, 3, 255, 251
+                                inStream(i) = 32
+                        End Select
+                    Next
+                    returndata = Encoding.ASCII.GetString(inStream)
+                Loop
+                Command = subSplit(1) & ChrW(13)
+                SendBytes = Encoding.ASCII.GetBytes(Command)
+                tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                Thread.Sleep(200)
+                returndata = ""
+                Do While tnSocket.Available > 0
+                    tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                    For i As Integer = 0 To 10000 Step 1
+                        Select Case inStream(i)
+                            Case Is = 0, 1, 3, 255, 251
+                                inStream(i) = 32
+                        End Select
+                    Next
+                    returndata = Encoding.ASCII.GetString(inStream)
+                Loop
+                Command = subSplit(2) & ChrW(13)
+                SendBytes = Encoding.ASCII.GetBytes(Command)
+                tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                Thread.Sleep(200)
+                returndata = ""
+                Do While tnSocket.Available > 0
+                    tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                    For i As Integer = 0 To 10000 Step 1
+                        Select Case inStream(i)
+                            Case Is = 0, 1, 3, 255, 251
+                                inStream(i) = 32
+                        End Select
+                    Next
+                    returndata = Encoding.ASCII.GetString(inStream)
+                Loop
+                Command = subSplit(3) & ChrW(13)
+                SendBytes = Encoding.ASCII.GetBytes(Command)
+                tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                Thread.Sleep(200)
+                returndata = ""
+                Do While tnSocket.Available > 0
+                    tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                    For i As Integer = 0 To 10000 Step 1
+                        Select Case inStream(i)
+                            Case Is = 0, 1, 3, 255, 251
+                                inStream(i) = 32
+                        End Select
+                    Next
+                    returndata = Encoding.ASCII.GetString(inStream)
+                Loop
+                ' Index 0 sends 48630 and index 1 sends 48631. With any other index, Command is
+                ' not reassigned and the previous text is sent again.
+                If cbPortNew.SelectedIndex = 0 Then
+                    Command = "48630" & ChrW(13)
+                ElseIf cbPortNew.SelectedIndex = 1 Then
+                    Command = "48631" & ChrW(13)
+                End If
+                SendBytes = Encoding.ASCII.GetBytes(Command)
+                tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                Thread.Sleep(200)
+                returndata = ""
+                Do While tnSocket.Available > 0
+                    tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                    For i As Integer = 0 To 10000 Step 1
+                        Select Case inStream(i)
+                            Case Is = 0, 1, 3, 255, 251
+                                inStream(i) = 32
+                        End Select
+                    Next
+                    returndata = Encoding.ASCII.GetString(inStream)
+                Loop
+                AppendRichTextBoxes(RichTextBox1, returndata)
+                For i = 1 To 4
+                    SendCr9999()
+                Next
+                Command = "9" & ChrW(13)
+                SendBytes = Encoding.ASCII.GetBytes(Command)
+                tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                Thread.Sleep(200)
+                returndata = ""
+                Do While tnSocket.Available > 0
+                    tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                    For i As Integer = 0 To 10000 Step 1
+                        Select Case inStream(i)
+                            Case Is = 0, 1, 3, 255, 251
+                                inStream(i) = 32
+                        End Select
+                    Next
+                    returndata = Encoding.ASCII.GetString(inStream)
+                Loop
+                AppendRichTextBoxes(RichTextBox1, returndata)
+            Else
+                Thread.Sleep(1000)
+                ' The newer unit is written only while NewDSPIPnano3 is set. The flag is cleared
+                ' first, so one request gives one write, and the port is always 48630 here.
+                If NewDSPIPnano3 = True Then
+                    NewDSPIPnano3 = False
+                    Command = "1" & ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(1000)
+                    returndata = ""
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    found = InStr(returndata, "Remote IP Adr: ")
+                    If found = 0 Then
+                        setnewDSPIP()
+                    Else
+                        If IPDSPchanged = False Then
+                            IPDSPSetold = returndata.Substring(found + 14, returndata.IndexOf(", P")).Trim
+                            IPDSPSetold = IPDSPSetold.Split(",")(0)
+                        End If
+                    End If
+                    For i = 1 To 7
+                        SendCr9999()
+                    Next
+                    Command = subSplit(0) & ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(200)
+                    returndata = ""
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    Command = subSplit(1) & ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(200)
+                    returndata = ""
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    Command = subSplit(2) & ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(200)
+                    returndata = ""
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    Command = subSplit(3) & ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(200)
+                    returndata = ""
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    Command = "48630" & ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(200)
+                    returndata = ""
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    AppendRichTextBoxes(RichTextBox1, returndata)
+                    For i = 1 To 4
+                        SendCr9999()
+                    Next
+                    Command = "9" & ChrW(13)
+                    SendBytes = Encoding.ASCII.GetBytes(Command)
+                    tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+                    Thread.Sleep(200)
+                    returndata = ""
+                    Do While tnSocket.Available > 0
+                        tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                        For i As Integer = 0 To 10000 Step 1
+                            Select Case inStream(i)
+                                Case Is = 0, 1, 3, 255, 251
+                                    inStream(i) = 32
+                            End Select
+                        Next
+                        returndata = Encoding.ASCII.GetString(inStream)
+                    Loop
+                    AppendRichTextBoxes(RichTextBox1, returndata)
+                End If
+            End If
+            ' The newer unit's socket is closed here because BWConnect reconnects it on port 250.
+            ' Errors while closing are ignored so the call still returns True.
+            If NewZenroDex = True Then
+                Try
+                    tnSocket.Close()
+                Catch ex As Exception
+                End Try
+            End If
+            Return True
+        Catch ex As Exception
+            ' Any exception in the sequence, including a dropped socket, ends the call with False.
+            Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' Writes the DSP address the user entered, after the same subnet check used for connecting.
+    ''' The search and DSP-IP buttons come back in every outcome.
+    ''' </summary>
+    Private Sub BWSetDSPIP_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        If Multinetwork = True Then
+            IPArvigoArray = IPArvigo.Split(".")
+            IPArray = IP.Split(".")
+            If IPArray(0) = IPArvigoArray(0) Then
+                If IPArray(1) = IPArvigoArray(1) Then
+                    If IPArray(2) = IPArvigoArray(2) Then
+                        WrongAdapater = False
+                        ' Set before the call so setnewDSPIP skips reading the device's previous
+                        ' address.
+                        IPDSPchanged = True
+                        setnewDSPIP()
+                        ' After the write, the newly sent address is recorded as the current one.
+                        IPDSPSetold = IPDSP
+                    Else
+                        WrongAdapater = True
+                    End If
+                Else
+                    WrongAdapater = True
+                End If
+            Else
+                WrongAdapater = True
+            End If
+        Else
+            Dim ipHostInfo As IPHostEntry = Dns.GetHostEntry(Dns.GetHostName())
+            Dim hostAddress As IPAddress
+            For Each hostAddress In ipHostInfo.AddressList
+                If hostAddress.AddressFamily.ToString() = System.Net.Sockets.ProtocolFamily.InterNetwork.ToString() Then
+                    IP = hostAddress.ToString()
+                End If
+            Next hostAddress
+            IPArvigoArray = IPArvigo.Split(".")
+            IPArray = IP.Split(".")
+            If IPArray(0) = IPArvigoArray(0) Then
+                If IPArray(1) = IPArvigoArray(1) Then
+                    If IPArray(2) = IPArvigoArray(2) Then
+                        WrongAdapater = False
+                        IPDSPchanged = True
+                        setnewDSPIP()
+                        IPDSPSetold = IPDSP
+                    Else
+                        WrongAdapater = True
+                    End If
+                Else
+                    WrongAdapater = True
+                End If
+            Else
+                WrongAdapater = True
+            End If
+        End If
+        If WrongAdapater = True Then
+            If Multinetwork = True Then
+                MsgBox("The selected ARVIGO is either in the wrong IP-range or you've selected the wrong Network adapter on the Network setup page.", MsgBoxStyle.Critical, "Wrong IP-range!")
+            Else
+                MsgBox("The selected ARVIGO is in the wrong IP-range! Please set the IP-address in the same IP-range as your computer.", MsgBoxStyle.Critical, "Wrong IP-range!")
+            End If
+        End If
+        AppendButtons(btnSearchArvigo, True)
+        AppendButtons(btnGetDSPIP, True)
+    End Sub
+
+
+    Private Sub BWSetDSPIP_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        BWSetDSPIP.CancelAsync()
+        mtbIPDSPNew.Text = ""
+        tbIPDSPSet.Text = ""
+        Timer3.Enabled = False
+        pbProgressBar.Value = 0
+        time = 0
+        MSARVIGOSetup.Enabled = True
+        ' The socket may already be closed by setnewDSPIP, so shutdown and close errors are
+        ' ignored.
+        Try
+            tnSocket.Shutdown(SocketShutdown.Both)
+            tnSocket.Disconnect(True)
+            tnSocket.Close()
+        Catch ex As Exception
+        End Try
+
+    End Sub
+End Class
