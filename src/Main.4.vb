@@ -102,7 +102,7 @@ Partial Public Class Main
             ' The connection is opened only if tnSocket is not already connected, so repeated
             ' sends reuse one connection.
             If tnSocket.Connected = False Then
-                Connect(IPQualalio, "250")
+                Connect(IPArvigo, "250")
             End If
 
             HeartbeatID = mtbHeartbeat.Text
@@ -389,10 +389,10 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub lbQUALALIO_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles lbQUALALIO.DrawItem
-        ' Items are custom-drawn only while QualalioFound is True. Otherwise nothing is painted
+    Private Sub lbARVIGO_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles lbARVIGO.DrawItem
+        ' Items are custom-drawn only while ArvigoFound is True. Otherwise nothing is painted
         ' for them.
-        If QualalioFound = True Then
+        If ArvigoFound = True Then
 
             ' Draw the background.  
             e.DrawBackground()
@@ -410,7 +410,7 @@ Partial Public Class Main
                 ' e.Index is -1 when the box has no item to draw, and indexing Items with it would
                 ' throw.
                 If (e.Index <> -1) Then
-                    e.Graphics.DrawString(lbQUALALIO.GetItemText(lbQUALALIO.Items(e.Index)), e.Font, foreColorBrush, e.Bounds)
+                    e.Graphics.DrawString(lbARVIGO.GetItemText(lbARVIGO.Items(e.Index)), e.Font, foreColorBrush, e.Bounds)
                 End If
             End Using
             ' If the ListBox has focus, draw a focus rectangle around the selected item.  
@@ -447,7 +447,7 @@ Partial Public Class Main
         Try
             Dim i As Integer
 
-            Connect(IPQualalio, "9999") 'Connects to the ZenroDex 
+            Connect(IPArvigo, "9999") 'Connects to the ZenroDex 
             SendCr9999()
 
             ' The replies are read in a fixed order, one field per prompt: first part, three more
@@ -650,6 +650,40 @@ Partial Public Class Main
             ActivateButtons()
         End Try
     End Sub
+    ' Opens tnSocket to the ARVIGO over TCP
+    Public Sub Connect(ByVal IP As String, ByVal Port As String)
+        remoteIPAddress = IPAddress.Parse(IP)
+        ep = New IPEndPoint(remoteIPAddress, CInt(Port))
+        tnSocket = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        ' Every read asks for ReceiveBufferSize bytes into inStream, so the buffer must not be larger.
+        tnSocket.ReceiveBufferSize = inStream.Length
+        tnSocket.Connect(ep)
+    End Sub
+
+    ' Sends a carriage return to the setup console (port 9999) and reads its reply into returndata
+    Public Sub SendCr9999()
+        Command = vbCr
+        SendBytes = System.Text.ASCIIEncoding.ASCII.GetBytes(Command)
+        tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+        Thread.Sleep(200)
+
+        returndata = ""
+        While tnSocket.Available > 0
+            tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+            ' remove garbage 
+            Dim p1 As Integer = 0
+            Do
+                If inStream(p1) = 0 Or inStream(p1) = 1 Or inStream(p1) = 3 Or inStream(p1) = 255 Or inStream(p1) = 251 Then
+                    inStream(p1) = 32
+                End If
+                p1 = p1 + 1
+            Loop Until p1 > 10000
+
+            returndata = ASCIIEncoding.ASCII.GetString(inStream)
+
+        End While
+    End Sub
+
     ' Disable Button Threading 
     Public Sub DeactivateButtons()
         ' btnSendSettings is disabled here, but ActivateButtons does not re-enable it.
@@ -659,7 +693,7 @@ Partial Public Class Main
         AppendButtons(btnGetSettings, False)
         AppendButtons(btnSendSettings, False)
         AppendButtons(btnGetFWVersion, False)
-        AppendButtons(btnSearchQualalio, False)
+        AppendButtons(btnSearchArvigo, False)
         AppendButtons(btnIdentify, False)
 
     End Sub
@@ -671,9 +705,9 @@ Partial Public Class Main
         AllOK()
         ' The search button stays off while a panel is connected.
         If Connected = True Then
-            AppendButtons(btnSearchQualalio, False)
+            AppendButtons(btnSearchArvigo, False)
         Else
-            AppendButtons(btnSearchQualalio, True)
+            AppendButtons(btnSearchArvigo, True)
         End If
 
         AppendButtons(btnIdentify, True)
@@ -696,6 +730,9 @@ Partial Public Class Main
         End If
 
     End Sub
+
+    Private Delegate Sub AppendButtonDelegate(ByVal TB As Button, ByVal Value As Boolean)
+    Private Delegate Sub AppendRichTextBoxDelegate(ByVal TB As RichTextBox, ByVal txt As String)
 
     'set Enabled property and at the same time invokes a thread to update Enabled property cross-thread.
     Private Sub AppendButtons(ByVal TB As Button, ByVal Value As Boolean)

@@ -245,7 +245,7 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' Sends Data as one UDP datagram to IPQualalio on port 10001, waits, then reads the reply into
+    ''' Sends Data as one UDP datagram to IPArvigo on port 10001, waits, then reads the reply into
     ''' answer. The returned array is exactly the bytes sent. Data must be at most 100 characters,
     ''' because ConvertBuffer holds 101 bytes and one of them is kept for the trailing CR. Every
     ''' character must be below 256, or Convert.ToByte throws OverflowException.
@@ -279,7 +279,7 @@ Partial Public Class Main
 
         Array.Copy(ConvertBuffer, ReturnSendBuffer, length + 1)
 
-        client.Send(ReturnSendBuffer, ReturnSendBuffer.Length, IPQualalio, 10001)
+        client.Send(ReturnSendBuffer, ReturnSendBuffer.Length, IPArvigo, 10001)
         ' The reply is not awaited. GetAnswer only sees what arrived within these 450 ms, and the
         ' pause blocks the calling thread.
         Threading.Thread.Sleep(450)
@@ -903,8 +903,8 @@ Partial Public Class Main
         ' exits here.
         If IP = "" Then Exit Sub
         IPSelected = True
-        ' Connect is enabled only once both an adapter IP and IPQualalio are non-empty.
-        If IPQualalio = "" Then Exit Sub
+        ' Connect is enabled only once both an adapter IP and IPArvigo are non-empty.
+        If IPArvigo = "" Then Exit Sub
         IPSelected = True
         btnConnect.Enabled = True
     End Sub

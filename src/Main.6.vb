@@ -287,6 +287,28 @@ Connectagain:          Connected = True
 
     End Sub
     ''' <summary>
+    ''' Asks the older unit for its firmware version over UDP.
+    ''' </summary>
+    Function GetFWVersion() As Boolean
+        ' answer keeps an earlier reply when none comes, so it is cleared first.
+        answer = ""
+        ConvertandSendUDP(GetFW)
+        Return FWVersionAuswerten(Split(answer, vbCr)(0))
+    End Function
+    ''' <summary>
+    ''' Accepts a firmware reply such as "ZenroDex2Sym=V1.0" (name=Vversion), keeps it in FWVersion
+    ''' and shows it. Anything else, an empty line or a prompt, gives False.
+    ''' </summary>
+    Function FWVersionAuswerten(ByVal Version As String) As Boolean
+        Version = Trim(Version)
+        If Version Like "?*=V#*" Then
+            FWVersion = Version
+            AppendTextBoxes(tbFWVersion, FWVersion)
+            Return True
+        End If
+        Return False
+    End Function
+    ''' <summary>
     ''' Writes IPDSP and the chosen port into the ARVIGO over the console on port 9999. Returns
     ''' False if any step throws, otherwise True.
     ''' </summary>

@@ -1107,6 +1107,7 @@ Partial Class Main
         Me.gbNetworkSetup.TabIndex = 3
         Me.gbNetworkSetup.TabStop = False
         Me.gbNetworkSetup.Text = "Network setup"
+        Me.gbNetworkSetup.Visible = False
         '
         'tbPortDSPSet
         '

@@ -14,6 +14,11 @@ Partial Public Class Main
 
 #Region " Threading "
 
+    Private Delegate Sub AppendCheckBoxDelegate(ByVal CB As CheckBox, ByVal Checked As Boolean)
+    Private Delegate Sub AppendTextBoxDelegate(ByVal TB As TextBox, ByVal txt As String)
+    Private Delegate Sub AppendMaskedTextBoxDelegate(ByVal MTB As MaskedTextBox, ByVal txt As String)
+    Private Delegate Sub AppendComboBoxDelegate(ByVal TB As ComboBox, ByVal Nr As Integer)
+
     ''' <summary>
     ''' Invoke runs the call on the control's UI thread and waits for it, so worker threads can set
     ''' controls through these helpers.
@@ -480,6 +485,19 @@ Partial Public Class Main
             btnGetDSPIP.Enabled = False
         End If
         btnSearchArvigo.Enabled = True
+    End Sub
+
+    ' What depends on a found ARVIGO, beside what WaitForPackets sets itself
+    Private Sub NoArvigo()
+        btnIdentify.Enabled = False
+        btnSetxPicoIP.Enabled = False
+        btnSetIPDSPnew.Enabled = False
+    End Sub
+
+    Private Sub ArvigoAvailable()
+        btnIdentify.Enabled = True
+        btnSetxPicoIP.Enabled = mtbIPxPicoNew.MaskCompleted
+        btnSetIPDSPnew.Enabled = mtbIPDSPNew.MaskCompleted
     End Sub
 
     Private Sub btnSetxPicoIP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetxPicoIP.Click
