@@ -374,12 +374,12 @@ Partial Public Class Main
         lbARVIGO.Items.Clear()
 
         NrOfBytes = client.Available
-        ' The count assumes 4 leading bytes plus 30 bytes per reply, e.g. 64 queued bytes give
-        ' (64-4)/30 = 2, so the For runs for indexes 0 to 2. CInt rounds halves to even, so 49
-        ' bytes give 1.5 and then 2.
-        NrOfDevice = CInt((NrOfBytes - 4) / 30)
+        ' Available may give the size of the next datagram only, so each datagram read takes the
+        ' next index: the program's own query at 0 and each ARVIGO from 1.
+        NrOfDevice = -1
         Do While NrOfBytes > 0
-            For LoopValue = 0 To NrOfDevice
+            NrOfDevice = NrOfDevice + 1
+            LoopValue = NrOfDevice
                 Dim ByteBuffer As Byte() = client.Receive(receivePoint)
                 ' The first datagram of a search is stored at index 0 without a MAC, and the list
                 ' is built from index 1, so index 0 is never shown.
@@ -429,7 +429,6 @@ Partial Public Class Main
                 End While
                 NrOfBytes = client.Available
                 FirstDevice = True
-            Next
         Loop
 
         'Verzamel IP plus MAC in lijst 

@@ -1,0 +1,58 @@
+Imports System.Runtime.ExceptionServices
+Imports ZalsaZa
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs a test with the program's main window up on a thread of its own, as the program does, and
+''' lets Windows Forms handle its events (the workers' ends among them) while the test waits.
+''' </summary>
+Public Module Ui
+    Public Sub WithMain(ByVal test As Action(Of Main))
+        Dim failure As Exception = Nothing
+        Dim uiThread As New Thread(
+            Sub()
+                SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                Dim form As New Main()
+                form.Show()
+                Try
+                    test(form)
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                form.Dispose()
+            End Sub)
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.Start()
+        uiThread.Join()
+        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 40)
+        Dim deadline As Date = Now.AddSeconds(seconds)
+        Do Until condition()
+            If Now > deadline Then Throw New TimeoutException("condition not met")
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>Runs action and closes each message box it shows; gives their titles.</summary>
+    Public Function MessageBoxes(ByVal action As Action) As List(Of String)
+        Dim titles As New List(Of String)
+        Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler closer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If f.GetType().Name.Contains("MessageBox") Then
+                        titles.Add(f.Text)
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        closer.Start()
+        action()
+        closer.Dispose()
+        Return titles
+    End Function
+End Module
