@@ -213,6 +213,8 @@ Partial Public Class Main
             HeartbeatID = ""
         End Try
 
+        ' The DSP value tells the series: index 0 of cbBelvirixDSP is Jupiter.
+        Jupiter = (DSP = "0")
         ' Only "0" and "1" change the processor selection. Any other value leaves the combo box as
         ' it was.
         If DSP = "0" Then

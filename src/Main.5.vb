@@ -21,7 +21,7 @@ Partial Public Class Main
 
 #Region " Inputs "
 
-    Private Sub cbx1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbx1_CheckedChanged(sender As Object, e As EventArgs) Handles cbx1.CheckedChanged
         ' A checked box switches button 1 to a preset. The ID boxes are hidden, the first preset
         ' is selected, and the button and LED IDs default to "0001", matching the button number.
         If cbx1.Checked Then
@@ -76,7 +76,7 @@ Partial Public Class Main
         AllOK()
     End Sub
 
-    Private Sub cbx2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbx2_CheckedChanged(sender As Object, e As EventArgs) Handles cbx2.CheckedChanged
         If cbx2.Checked Then
             If Jupiter Then
                 mtbBtn2ID.Visible = False
@@ -122,7 +122,7 @@ Partial Public Class Main
         AllOK()
     End Sub
 
-    Private Sub cbx3_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbx3_CheckedChanged(sender As Object, e As EventArgs) Handles cbx3.CheckedChanged
         If cbx3.Checked Then
             If Jupiter Then
                 mtbBtn3ID.Visible = False
@@ -167,7 +167,7 @@ Partial Public Class Main
         AllOK()
     End Sub
 
-    Private Sub cbx4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbx4_CheckedChanged(sender As Object, e As EventArgs) Handles cbx4.CheckedChanged
         If cbx4.Checked Then
             If Jupiter Then
                 mtbBtn4ID.Visible = False
@@ -213,11 +213,22 @@ Partial Public Class Main
         AllOK()
     End Sub
 
+    ' Keeps Button1Dir in step with the chosen direction: "0" normal, "1" invert
+    Private Sub cbDirection1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbDirection1.SelectedIndexChanged
+        Button1Dir = CStr(cbDirection1.SelectedIndex)
+    End Sub
+
+    ' dB to Level calculator: -72 dB to +12 dB spread evenly over the max. Level's 0 to 65535
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Calc = CSng(Math.Round((Val(mtbCalc.Text) + 72) * 65535 / 84))
+        tbCalcResult.Text = Format(Calc, "00000")
+    End Sub
+
     ''' <summary>
     ''' Runs the whole exchange on the UI thread, which stays unresponsive during the pauses in
     ''' ConvertandSendUDP.
     ''' </summary>
-    Private Sub Button6_Click(sender As Object, e As EventArgs)
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         SetupSettings()
     End Sub
 
@@ -897,7 +908,7 @@ Partial Public Class Main
 
 #End Region ' Inputs
 
-    Private Sub lbNetworkAdapter_SelectedIndexChanged(sender As Object, e As EventArgs) ' Stores the selected adapter IP and sets IPSelected to true
+    Private Sub lbNetworkAdapter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lbNetworkAdapter.SelectedIndexChanged ' Stores the selected adapter IP and sets IPSelected to true
         IP = lbNetworkAdapter.SelectedItem
         ' A Nothing selection compares equal to "" in Visual Basic, so clearing the selection also
         ' exits here.
@@ -909,7 +920,7 @@ Partial Public Class Main
         btnConnect.Enabled = True
     End Sub
 
-    Private Sub lbNetworkAdapter_DrawItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs) ' Draws ListBox
+    Private Sub lbNetworkAdapter_DrawItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs) Handles lbNetworkAdapter.DrawItem ' Draws ListBox
         e.DrawBackground()
 
         If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then

@@ -11,7 +11,7 @@ Partial Public Class Main
     ''' Background check that the selected ARVIGO shares the computer's first three address octets
     ''' before the DSP address is read; getDSPIP runs only when they match.
     ''' </summary>
-    Private Sub BWGetIPDSP_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BWGetIPDSP_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWGetIPDSP.DoWork
         AppendTextBoxes(tbIPDSPSet, "")
         Application.DoEvents()
         'Check if ARVIGO is in same network as the computer
@@ -77,7 +77,7 @@ Partial Public Class Main
     ''' Resets the shared progress state (timer, bar, counter) so the next operation starts the bar
     ''' from zero.
     ''' </summary>
-    Private Sub BWGetIPDSP_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BWGetIPDSP_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BWGetIPDSP.RunWorkerCompleted
         BWGetIPDSP.CancelAsync()
         ActivateButtons()
         Timer3.Enabled = False
@@ -87,7 +87,7 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub Timer3_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer3_Tick(sender As System.Object, e As System.EventArgs) Handles Timer3.Tick
         ' Advances one step per tick. When the bar reaches 100 the timer stops and the bar drops
         ' back to 0 instead of exceeding its top value.
         time = time + 1
@@ -214,6 +214,8 @@ Partial Public Class Main
                     End If
                 Else
                     MsgBox("The wrong ARVIGO is connected! Please reconfigure the ARVIGO with the IP " & existingIP & "! Always click on disconnect before removing the ARVIGO!", MsgBoxStyle.Critical, "Wrong ARVIGO connected!")
+                    ' Tells BWConnect_RunWorkerCompleted that the user knows why.
+                    e.Result = existingIP
                     success = False
                 End If
                 ' On any failure here the connect timer stops and the search, connect and identify
@@ -286,6 +288,96 @@ Connectagain:          Connected = True
         End If
 
     End Sub
+    Private Sub BWConnect_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BWConnect.RunWorkerCompleted
+        TimerConnect.Enabled = False
+        pbProgressBar.Value = 0
+        time = 0
+        If e.Error Is Nothing AndAlso success = True Then
+            ' Connected: the close box and the Network setup menu stay locked until Disconnect.
+            ActivateButtons()
+            btnDisconnect.Enabled = True
+            lbDisconnectInfo1.Visible = True
+            lbDisconnectInfo2.Visible = True
+        Else
+            ' e.Result holds the address of a wrong ARVIGO, of which the user has been told.
+            If e.Error IsNot Nothing OrElse e.Result Is Nothing Then
+                MsgBox("No connection to the ARVIGO " & IPArvigo & "! Please check the ARVIGO and search again.", MsgBoxStyle.Critical, "No connection!")
+            End If
+            ' Frees the UDP port that BWConnect_DoWork bound for the older unit.
+            If Connected = True Then
+                client.Close()
+            End If
+            Connected = False
+            ControlBox = True
+            MSNetworkSetup.Enabled = True
+            btnSearchArvigo.Enabled = True
+            lbARVIGO.Enabled = True
+            btnConnect.Enabled = True
+            btnIdentify.Enabled = True
+            btnGetDSPIP.Enabled = True
+        End If
+    End Sub
+
+    Private Sub TimerConnect_Tick(sender As System.Object, e As System.EventArgs) Handles TimerConnect.Tick, TimerDisconnect.Tick
+        time = time + 1
+        pbProgressBar.Value = time
+        If pbProgressBar.Value = 100 Then
+            CType(sender, System.Windows.Forms.Timer).Enabled = False
+            pbProgressBar.Value = 0
+            time = 0
+        End If
+    End Sub
+
+    Private Sub btnDisconnect_Click(sender As System.Object, e As System.EventArgs) Handles btnDisconnect.Click
+        btnDisconnect.Enabled = False
+        DeactivateButtons()
+        time = 0
+        TimerDisconnect.Enabled = True
+        BWDisconnect.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' Closes the panel's setup and gives the ARVIGO back the DSP address it had when it was
+    ''' connected.
+    ''' </summary>
+    Private Sub BWDisconnect_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BWDisconnect.DoWork
+        If NewZenroDex = False Then
+            ConvertandSendUDP(CloseSetup)
+            ' Frees port 48630, which BWConnect_DoWork binds again on the next Connect.
+            client.Close()
+        Else
+            If tnSocket.Connected = False Then
+                Connect(IPArvigo, "250")
+            End If
+            Command = CloseSetup + ChrW(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+            Thread.Sleep(300)
+            tnSocket.Close()
+        End If
+        ' IPDSPSetold was read when connecting, so it is not read again; the next Connect reads it.
+        IPDSP = IPDSPSetold
+        IPDSPchanged = True
+        setnewDSPIP()
+        IPDSPchanged = False
+    End Sub
+
+    Private Sub BWDisconnect_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BWDisconnect.RunWorkerCompleted
+        TimerDisconnect.Enabled = False
+        pbProgressBar.Value = 0
+        time = 0
+        Connected = False
+        ActivateButtons()
+        btnGetSettings.Enabled = False
+        btnSendSettings.Enabled = False
+        ControlBox = True
+        MSNetworkSetup.Enabled = True
+        lbARVIGO.Enabled = True
+        btnConnect.Enabled = True
+        lbDisconnectInfo1.Visible = False
+        lbDisconnectInfo2.Visible = False
+    End Sub
+
     ''' <summary>
     ''' Asks the older unit for its firmware version over UDP.
     ''' </summary>
@@ -429,9 +521,9 @@ Connectagain:          Connected = True
                     Next
                     returndata = Encoding.ASCII.GetString(inStream)
                 Loop
-                ' Index 0 sends 48630 and index 1 sends 48631. With any other index, Command is
-                ' not reassigned and the previous text is sent again.
-                If cbPortNew.SelectedIndex = 0 Then
+                ' Index 1 sends 48631. Index 0, or no port chosen, sends 48630, the port the
+                ' program listens on.
+                If cbPortNew.SelectedIndex <= 0 Then
                     Command = "48630" & ChrW(13)
                 ElseIf cbPortNew.SelectedIndex = 1 Then
                     Command = "48631" & ChrW(13)
@@ -614,11 +706,44 @@ Connectagain:          Connected = True
             Return False
         End Try
     End Function
+    Private Sub mtbIPDSPNew_KeyUp(sender As Object, e As KeyEventArgs) Handles mtbIPDSPNew.KeyUp
+        btnSetIPDSPnew.Enabled = mtbIPDSPNew.MaskCompleted
+    End Sub
+
+    Private Sub mtbIPxPicoNew_KeyUp(sender As Object, e As KeyEventArgs) Handles mtbIPxPicoNew.KeyUp
+        btnSetxPicoIP.Enabled = mtbIPxPicoNew.MaskCompleted
+    End Sub
+
+    ' The hidden twin of the "Set ARVIGO IP" box
+    Private Sub mtbIPArvigoNew_KeyUp(sender As Object, e As KeyEventArgs) Handles mtbIPArvigoNew.KeyUp
+        IPArvigoNew = mtbIPArvigoNew.Text
+        btnSetIPArvigo.Enabled = mtbIPArvigoNew.MaskCompleted
+    End Sub
+
+    Private Sub btnSetIPArvigo_Click(sender As System.Object, e As System.EventArgs) Handles btnSetIPArvigo.Click
+        mtbIPxPicoNew.Text = IPArvigoNew
+        btnSetxPicoIP_Click(sender, e)
+    End Sub
+
+    Private Sub mtbIPArvigo_KeyUp(sender As Object, e As KeyEventArgs) Handles mtbIPArvigo.KeyUp
+        IPArvigo = Replace(mtbIPArvigo.Text, " ", "")
+    End Sub
+
+    Private Sub btnSetIPDSPnew_Click(sender As System.Object, e As System.EventArgs) Handles btnSetIPDSPnew.Click
+        IPDSP = mtbIPDSPNew.Text
+        ' The newer unit takes a new DSP address only when asked for it.
+        NewDSPIPnano3 = True
+        MSARVIGOSetup.Enabled = False
+        DeactivateButtons()
+        Timer3.Enabled = True
+        BWSetDSPIP.RunWorkerAsync()
+    End Sub
+
     ''' <summary>
     ''' Writes the DSP address the user entered, after the same subnet check used for connecting.
     ''' The search and DSP-IP buttons come back in every outcome.
     ''' </summary>
-    Private Sub BWSetDSPIP_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BWSetDSPIP_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWSetDSPIP.DoWork
         If Multinetwork = True Then
             IPArvigoArray = IPArvigo.Split(".")
             IPArray = IP.Split(".")
@@ -680,7 +805,7 @@ Connectagain:          Connected = True
     End Sub
 
 
-    Private Sub BWSetDSPIP_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BWSetDSPIP_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BWSetDSPIP.RunWorkerCompleted
         BWSetDSPIP.CancelAsync()
         mtbIPDSPNew.Text = ""
         tbIPDSPSet.Text = ""

@@ -306,6 +306,75 @@ Partial Public Class Main
 #End Region
 
 #Region " General "
+    Private Sub btnGetSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetSettings.Click
+        btnDisconnect.Enabled = False
+        DeactivateButtons()
+        Timer2.Enabled = True
+        BWClient.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' Asks the connected panel for all values, over UDP for the older unit and on port 250 for the
+    ''' newer one, and fills the form with them.
+    ''' </summary>
+    Private Sub BWClient_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWClient.DoWork
+        If NewZenroDex = False Then
+            ' answer keeps an earlier reply when none comes, so it is cleared first.
+            answer = ""
+            ConvertandSendUDP(GetAll)
+            SettingAuswerten(Split(answer, vbCr))
+        Else
+            If tnSocket.Connected = False Then
+                Connect(IPArvigo, "250")
+            End If
+            Command = GetAll & vbCr
+            SendBytes = System.Text.ASCIIEncoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
+            Threading.Thread.Sleep(300)
+            returndata = ""
+            Do While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, SocketFlags.None)
+                For i As Integer = 0 To 10000 Step 1
+                    Select Case inStream(i)
+                        Case Is = 0, 1, 3, 255, 251
+                            inStream(i) = 32
+                    End Select
+                Next
+                returndata = System.Text.ASCIIEncoding.ASCII.GetString(inStream)
+            Loop
+            SettingAuswerten(Split(returndata, vbCr))
+        End If
+
+        ' The filled boxes are checked as typed ones are, so that the fields and AllValid agree.
+        Invoke(New MethodInvoker(
+            Sub()
+                Check_mtbF1max()
+                Check_mtbF2max()
+                Check_mtbF3max()
+                Check_mtbF4max()
+                Check_mtbF5max()
+                Check_mtbF6max()
+                Check_mtbF7max()
+                Check_mtbF8max()
+                Check_mtbF1CID()
+                Check_mtbF2CID()
+                Check_mtbF3CID()
+                Check_mtbF4CID()
+                Check_mtbF5CID()
+                Check_mtbF6CID()
+                Check_mtbF7CID()
+                Check_mtbF8CID()
+                Check_mtbLED1ID()
+                Check_mtbLED2ID()
+                Check_mtbLED3ID()
+                Check_mtbLED4ID()
+                Check_mtbBtn1ID()
+                Check_mtbBtn2ID()
+                Check_mtbBtn3ID()
+                Check_mtbBtn4ID()
+            End Sub))
+    End Sub
+
     ''' <summary>
     ''' This handler runs on the UI thread, so the controls are set directly here.
     ''' </summary>
@@ -578,6 +647,18 @@ Partial Public Class Main
 #End Region
 
 #Region " Menu "
+
+    Private Sub MSARVIGOSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MSARVIGOSetup.Click
+        gbNetworkSetup.Visible = False
+        gbARVIGOSetup.Visible = True
+    End Sub
+
+    Private Sub MSNetworkSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MSNetworkSetup.Click
+        gbARVIGOSetup.Visible = False
+        ' The designer leaves this page below the other one, so it is shown where that one stands.
+        gbNetworkSetup.Location = gbARVIGOSetup.Location
+        gbNetworkSetup.Visible = True
+    End Sub
 
     Private Sub MSARVIGOSetup_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MSARVIGOSetup.MouseEnter
         MSARVIGOSetup.ForeColor = Color.White

@@ -56,3 +56,23 @@ Public Module Ui
         Return titles
     End Function
 End Module
+
+''' <summary>What a user does in the main window, step by step.</summary>
+Public Module Steps
+    ''' <summary>Types text into a box: its KeyUp follows, as after a key.</summary>
+    Public Sub Type(ByVal box As Control, ByVal text As String)
+        box.Text = text
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(box, {New KeyEventArgs(Keys.End)})
+    End Sub
+
+    Public Sub SearchAndChoose(ByVal form As ZalsaZa.Main, ByVal address As String)
+        form.btnSearchArvigo.PerformClick()
+        form.lbARVIGO.SelectedIndex = form.lbARVIGO.Items.Cast(Of String).ToList().FindIndex(Function(i) i.StartsWith(address & " "))
+    End Sub
+
+    Public Sub Click(ByVal button As Button, ByVal worker As ComponentModel.BackgroundWorker)
+        button.PerformClick()
+        WaitFor(Function() Not worker.IsBusy, 90)
+    End Sub
+End Module
