@@ -23,3 +23,61 @@ Public Class PanelTests
             End Sub)
     End Sub
 End Class
+
+Public Class NewerUnitTests
+    <Fact>
+    Public Sub NewerUnitConnectsAndDisconnects()
+        WithMain(
+            Sub(form)
+                SearchAndChoose(form, Newer)
+                Click(form.btnConnect, form.BWConnect)
+                Assert.Equal("ZenroDex3Sym=V2.1", form.tbFWVersion.Text)
+                Assert.True(form.btnDisconnect.Enabled)
+                Assert.True(form.btnGetSettings.Enabled)
+                Assert.False(form.MSNetworkSetup.Enabled)
+
+                Click(form.btnDisconnect, form.BWDisconnect)
+                Assert.True(form.ControlBox)
+                Assert.True(form.MSNetworkSetup.Enabled)
+                Assert.True(form.lbARVIGO.Enabled)
+                Assert.False(form.btnSendSettings.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewerUnitGetsAndSendsSettings()
+        Lan("start", "arvigo2")
+        Dim held = PanelValues(Newer)
+        WithMain(
+            Sub(form)
+                SearchAndChoose(form, Newer)
+                Click(form.btnConnect, form.BWConnect)
+                Click(form.btnGetSettings, form.BWClient)
+                Assert.Equal(held("F1"), form.mtbF1CID.Text)
+                Assert.Equal(held("F8"), form.mtbF8CID.Text)
+                Assert.Equal(held("B2"), form.mtbBtn2ID.Text)
+                Assert.Equal(held("L4"), form.mtbLED4ID.Text)
+                Assert.Equal(held("M3"), form.mtbF3max.Text)
+                Assert.Equal(1, form.cbBelvirixDSP.SelectedIndex)
+                Assert.True(form.btnSendSettings.Enabled)
+
+                Type(form.mtbF2CID, "0777")
+                Type(form.mtbF6max, "01234")
+                Type(form.mtbLED1ID, "0456")
+                form.cbHeartbeat.Checked = True
+                Type(form.mtbHeartbeat, "4321")
+                Click(form.btnSendSettings, form.BWClientSend)
+                Dim sent = PanelValues(Newer)
+                Assert.Equal("0777", sent("F2"))
+                Assert.Equal("01234", sent("M6"))
+                Assert.Equal("0456", sent("L1"))
+                Assert.Equal("14321", sent("H"))
+
+                form.mtbF2CID.Text = ""
+                Click(form.btnGetSettings, form.BWClient)
+                Assert.Equal("0777", form.mtbF2CID.Text)
+                Assert.Equal("4321", form.mtbHeartbeat.Text)
+                Click(form.btnDisconnect, form.BWDisconnect)
+            End Sub)
+    End Sub
+End Class

@@ -4,27 +4,43 @@ Imports ZalsaZa
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs a test with the program's main window up on a thread of its own, as the program does, and
-''' lets Windows Forms handle its events (the workers' ends among them) while the test waits.
+''' Runs each test with the program's main window up on one thread that Windows Forms runs, as in
+''' the program, and lets it handle its events (the workers' ends among them) while a test waits.
 ''' </summary>
 Public Module Ui
+    Private ReadOnly UiThread As Control = StartUiThread()
+
+    Private Function StartUiThread() As Control
+        Dim ready As New ManualResetEvent(False)
+        Dim dispatcher As Control = Nothing
+        Dim loopThread As New Thread(
+            Sub()
+                dispatcher = New Control()
+                dispatcher.CreateControl()
+                Dim handle As IntPtr = dispatcher.Handle
+                ready.Set()
+                Application.Run()
+            End Sub)
+        loopThread.IsBackground = True
+        loopThread.SetApartmentState(ApartmentState.STA)
+        loopThread.Start()
+        ready.WaitOne()
+        Return dispatcher
+    End Function
+
     Public Sub WithMain(ByVal test As Action(Of Main))
         Dim failure As Exception = Nothing
-        Dim uiThread As New Thread(
+        UiThread.Invoke(New MethodInvoker(
             Sub()
-                SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-                Dim form As New Main()
-                form.Show()
                 Try
-                    test(form)
+                    Using form As New Main()
+                        form.Show()
+                        test(form)
+                    End Using
                 Catch ex As Exception
                     failure = ex
                 End Try
-                form.Dispose()
-            End Sub)
-        uiThread.SetApartmentState(ApartmentState.STA)
-        uiThread.Start()
-        uiThread.Join()
+            End Sub))
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
