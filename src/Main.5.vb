@@ -424,8 +424,7 @@ Partial Public Class Main
             Next
 
             ' ValidCount gets one "1" per set flag, so a length of 16 means all of flags 0-15 are
-            ' set. When this test fails or Connected is false, this branch leaves btnSendSettings
-            ' as it was.
+            ' set. When this test fails or Connected is false, btnSendSettings is disabled.
             If ValidCount.Length >= 16 And Connected = True Then
                 If cbx1.Checked = True Then
                     faderbuttoncount = faderbuttoncount + 1
@@ -476,6 +475,8 @@ Partial Public Class Main
                 Else
                     AppendButtons(btnSendSettings, False)
                 End If
+            Else
+                AppendButtons(btnSendSettings, False)
             End If
         End If
 

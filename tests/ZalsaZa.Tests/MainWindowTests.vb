@@ -23,6 +23,33 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub MenuItemsSwitchPages()
+        WithMain(
+            Sub(form)
+                form.MSNetworkSetup.PerformClick()
+                Assert.True(form.gbNetworkSetup.Visible)
+                Assert.False(form.gbARVIGOSetup.Visible)
+                Assert.Equal(form.gbARVIGOSetup.Location, form.gbNetworkSetup.Location)
+                form.MSARVIGOSetup.PerformClick()
+                Assert.True(form.gbARVIGOSetup.Visible)
+                Assert.False(form.gbNetworkSetup.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CalculatorGivesTheLevelOfTheDb()
+        WithMain(
+            Sub(form)
+                form.Button1.Visible = True
+                For Each dBAndLevel In {({"-72", "00000"}), ({"+12", "65535"}), ({"-30", "32768"})}
+                    Type(form.mtbCalc, dBAndLevel(0))
+                    form.Button1.PerformClick()
+                    Assert.Equal(dBAndLevel(1), form.tbCalcResult.Text)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SearchListsBothStandInsWithAddressAndMac()
         WithMain(
             Sub(form)
@@ -35,5 +62,21 @@ Public Class MainWindowTests
                 Assert.EndsWith("MAC: 02:00:0A:4D:00:0C", items(1))
                 Assert.True(form.btnConnect.Enabled)
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SearchWithNoStandInUpReportsNone()
+        Lan("stop")
+        Try
+            WithMain(
+                Sub(form)
+                    Dim told = MessageBoxes(Sub() form.btnSearchArvigo.PerformClick())
+                    Assert.Equal({"No ARVIGO found"}, told)
+                    Assert.Equal(0, form.lbARVIGO.Items.Count)
+                    Assert.False(form.btnConnect.Enabled)
+                End Sub)
+        Finally
+            Lan("start")
+        End Try
     End Sub
 End Class

@@ -24,6 +24,87 @@ Public Class PanelTests
     End Sub
 End Class
 
+Public Class OlderUnitSettingsTests
+    <Fact>
+    Public Sub OlderUnitGetsChecksAndSendsSettings()
+        Lan("start", "arvigo1")
+        Dim held = PanelValues(Older)
+        WithMain(
+            Sub(form)
+                SearchAndChoose(form, Older)
+                Click(form.btnConnect, form.BWConnect)
+                Click(form.btnGetSettings, form.BWClient)
+                Assert.Equal(held("F1"), form.mtbF1CID.Text)
+                Assert.Equal(held("F5"), form.mtbF5CID.Text)
+                Assert.Equal(held("B3"), form.mtbBtn3ID.Text)
+                Assert.Equal(held("L2"), form.mtbLED2ID.Text)
+                Assert.Equal(held("M8"), form.mtbF8max.Text)
+                Assert.Equal(0, form.cbBelvirixDSP.SelectedIndex)
+                Assert.True(form.btnSendSettings.Enabled)
+
+                ' A value out of range empties its box, an incomplete one is marked invalid.
+                Type(form.mtbF1max, "70000")
+                Assert.Equal("", form.mtbF1max.Text)
+                Assert.False(form.btnSendSettings.Enabled)
+                Type(form.mtbF1max, "60000")
+                Assert.True(form.btnSendSettings.Enabled)
+                Type(form.mtbLED2ID, "12")
+                Assert.False(form.btnSendSettings.Enabled)
+                Type(form.mtbLED2ID, "0012")
+                Assert.True(form.btnSendSettings.Enabled)
+
+                ' A preset button hides its IDs and takes its own number as both.
+                form.cbx4.Checked = True
+                Assert.False(form.mtbBtn4ID.Visible)
+                Assert.False(form.mtbLED4ID.Visible)
+                Assert.True(form.cbPreset4.Visible)
+                Assert.Equal("0004", form.mtbBtn4ID.Text)
+                form.cbx3.Checked = True
+                form.cbx3.Checked = False
+                Assert.True(form.mtbBtn3ID.Visible)
+                Assert.True(form.cbDirection3.Visible)
+                form.cbDirection1.SelectedIndex = 1
+
+                Click(form.btnSendSettings, form.BWClientSend)
+                Dim sent = PanelValues(Older)
+                Assert.Equal("60000", sent("M1"))
+                Assert.Equal("0012", sent("L2"))
+                Assert.Equal("1", sent("P4"))
+                Assert.Equal("0004", sent("B4"))
+                Assert.Equal("0003", sent("L3"))
+                Assert.Equal("1", sent("D1"))
+
+                Type(form.mtbF1max, "00001")
+                Click(form.btnGetSettings, form.BWClient)
+                Assert.Equal("60000", form.mtbF1max.Text)
+                Assert.True(form.cbx4.Checked)
+                Assert.Equal(1, form.cbDirection1.SelectedIndex)
+                Click(form.btnDisconnect, form.BWDisconnect)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConnectToAnArvigoThatStoppedAnsweringUnlocksTheWindow()
+        WithMain(
+            Sub(form)
+                SearchAndChoose(form, Older)
+                Lan("stop", "arvigo1")
+                Try
+                    Dim told = MessageBoxes(Sub() Click(form.btnConnect, form.BWConnect))
+                    Assert.Equal({"No connection!"}, told)
+                Finally
+                    Lan("start", "arvigo1")
+                End Try
+                Assert.True(form.ControlBox)
+                Assert.True(form.MSNetworkSetup.Enabled)
+                Assert.True(form.btnSearchArvigo.Enabled)
+                Assert.True(form.btnConnect.Enabled)
+                Assert.False(form.btnDisconnect.Enabled)
+                Assert.False(form.lbDisconnectInfo1.Visible)
+            End Sub)
+    End Sub
+End Class
+
 Public Class NewerUnitTests
     <Fact>
     Public Sub NewerUnitConnectsAndDisconnects()

@@ -1,0 +1,80 @@
+Public Class NetworkSetupTests
+    <Fact>
+    Public Sub GetDspIpShowsTheAddressTheConsoleHolds()
+        WithMain(
+            Sub(form)
+                SearchAndChoose(form, Older)
+                form.MSNetworkSetup.PerformClick()
+                Click(form.btnGetDSPIP, form.BWGetIPDSP)
+                Assert.Equal(DspAddress(Older), form.tbIPDSPSet.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SetDspIpWritesTheTypedAddressToEitherUnit()
+        WithMain(
+            Sub(form)
+                form.btnSearchArvigo.PerformClick()
+                form.MSNetworkSetup.PerformClick()
+                For Each unitAndAddress In {({Older, "21"}), ({Newer, "22"})}
+                    form.lbARVIGO.SelectedIndex = form.lbARVIGO.Items.Cast(Of String).ToList().FindIndex(Function(i) i.StartsWith(unitAndAddress(0) & " "))
+                    Type(form.mtbIPDSPNew, "010.077.000.0" & unitAndAddress(1))
+                    Click(form.btnSetIPDSPnew, form.BWSetDSPIP)
+                    Assert.Equal("10.77.0." & unitAndAddress(1), DspAddress(unitAndAddress(0)))
+                    Click(form.btnGetDSPIP, form.BWGetIPDSP)
+                    Assert.Equal("10.77.0." & unitAndAddress(1), form.tbIPDSPSet.Text)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SetArvigoIpGoesToTheChosenStandInOnly()
+        Try
+            WithMain(
+                Sub(form)
+                    SearchAndChoose(form, Newer)
+                    form.MSNetworkSetup.PerformClick()
+                    Type(form.mtbIPxPicoNew, "010.077.000.099")
+                    form.btnSetxPicoIP.PerformClick()
+                    Assert.Contains("IP addr 10.77.0.99,", ConsoleSummary(Newer))
+                    Assert.Contains("IP addr 10.77.0.11,", ConsoleSummary(Older))
+                End Sub)
+        Finally
+            Lan("start", "arvigo2")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IncompleteAddressKeepsItsSetButtonDisabled()
+        WithMain(
+            Sub(form)
+                SearchAndChoose(form, Older)
+                form.MSNetworkSetup.PerformClick()
+                Type(form.mtbIPDSPNew, "010.077")
+                Type(form.mtbIPxPicoNew, "010.077.000")
+                Assert.False(form.btnSetIPDSPnew.Enabled)
+                Assert.False(form.btnSetxPicoIP.Enabled)
+                Type(form.mtbIPxPicoNew, "010.077.000.011")
+                Assert.True(form.btnSetxPicoIP.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GetDspIpFromAnArvigoThatStoppedAnsweringGivesTheButtonsBack()
+        WithMain(
+            Sub(form)
+                SearchAndChoose(form, Older)
+                form.MSNetworkSetup.PerformClick()
+                Lan("stop", "arvigo1")
+                Try
+                    Click(form.btnGetDSPIP, form.BWGetIPDSP)
+                Finally
+                    Lan("start", "arvigo1")
+                End Try
+                Assert.True(form.btnGetDSPIP.Enabled)
+                Assert.True(form.btnSearchArvigo.Enabled)
+                Assert.True(form.MSARVIGOSetup.Enabled)
+                Assert.Equal("", form.tbIPDSPSet.Text)
+            End Sub)
+    End Sub
+End Class
