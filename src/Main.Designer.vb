@@ -404,6 +404,7 @@ Partial Class Main
         Me.cbPreset4.Name = "cbPreset4"
         Me.cbPreset4.Size = New System.Drawing.Size(65, 21)
         Me.cbPreset4.TabIndex = 86
+        Me.cbPreset4.Visible = False
         '
         'cbPreset3
         '
@@ -415,6 +416,7 @@ Partial Class Main
         Me.cbPreset3.Name = "cbPreset3"
         Me.cbPreset3.Size = New System.Drawing.Size(65, 21)
         Me.cbPreset3.TabIndex = 85
+        Me.cbPreset3.Visible = False
         '
         'cbPreset2
         '
@@ -426,6 +428,7 @@ Partial Class Main
         Me.cbPreset2.Name = "cbPreset2"
         Me.cbPreset2.Size = New System.Drawing.Size(65, 21)
         Me.cbPreset2.TabIndex = 84
+        Me.cbPreset2.Visible = False
         '
         'cbPreset1
         '
@@ -437,6 +440,7 @@ Partial Class Main
         Me.cbPreset1.Name = "cbPreset1"
         Me.cbPreset1.Size = New System.Drawing.Size(65, 21)
         Me.cbPreset1.TabIndex = 83
+        Me.cbPreset1.Visible = False
         '
         'cbDirection4
         '

@@ -6,7 +6,9 @@ Public Class MainWindowTests
                 Assert.Equal({"ARVIGO setup", "Network setup", "About"},
                              form.MSMenu.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray())
                 Assert.True(form.gbARVIGOSetup.Visible)
-                Assert.Same(form, form.gbNetworkSetup.Parent)
+                Assert.False(form.gbNetworkSetup.Visible)
+                Assert.True(form.mtbBtn1ID.Visible)
+                Assert.False(form.cbPreset1.Visible)
             End Sub)
     End Sub
 
