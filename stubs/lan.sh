@@ -37,8 +37,13 @@ add_host() {
 }
 
 stop_device() {
-    [ -f "$RUN/$1.pid" ] && kill "$(cat "$RUN/$1.pid")" 2>/dev/null || true
-    rm -f "$RUN/$1.pid"
+    if [ -f "$RUN/$1.pid" ]; then
+        local pid
+        pid=$(cat "$RUN/$1.pid")
+        kill "$pid" 2>/dev/null || true
+        while kill -0 "$pid" 2>/dev/null; do sleep 0.1; done
+        rm -f "$RUN/$1.pid"
+    fi
 }
 
 start_device() {
@@ -49,9 +54,9 @@ start_device() {
     mkdir -p $RUN
     ip netns exec "zalsaza-$1" mono "$ARVIGO" "$unit" "$addr" > "$RUN/$1.log" 2>&1 &
     echo $! > "$RUN/$1.pid"
-    # Ready once its setup console takes a connection.
+    # Ready once its setup console answers a session (which also warms it up).
     for _ in $(seq 100); do
-        ip netns exec zalsaza-pc bash -c "exec 3<>/dev/tcp/$addr/9999" 2>/dev/null && return 0
+        ip netns exec zalsaza-pc bash -c "exec 3<>/dev/tcp/$addr/9999 && printf '\r8\r' >&3 && timeout 5 cat <&3" > /dev/null 2>&1 && return 0
         sleep 0.1
     done
     echo "stand-in $1 did not start" >&2
