@@ -9,6 +9,8 @@ Imports ZalsaZa
 ''' </summary>
 Public Module Ui
     Private ReadOnly UiThread As Control = StartUiThread()
+    ' Titles of the message boxes closed since a test or MessageBoxes last took them
+    Private ReadOnly Told As New List(Of String)
 
     Private Function StartUiThread() As Control
         Dim ready As New ManualResetEvent(False)
@@ -18,6 +20,18 @@ Public Module Ui
                 dispatcher = New Control()
                 dispatcher.CreateControl()
                 Dim handle As IntPtr = dispatcher.Handle
+                ' Closes every message box, so that none waits for a click that no test gives.
+                Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+                AddHandler closer.Tick,
+                    Sub()
+                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            If f.GetType().Name.Contains("MessageBox") Then
+                                Told.Add(f.Text)
+                                f.Close()
+                            End If
+                        Next
+                    End Sub
+                closer.Start()
                 ready.Set()
                 Application.Run()
             End Sub)
@@ -28,15 +42,18 @@ Public Module Ui
         Return dispatcher
     End Function
 
+    ''' <summary>Runs test with a new main window; a message box it did not expect fails it.</summary>
     Public Sub WithMain(ByVal test As Action(Of Main))
         Dim failure As Exception = Nothing
         UiThread.Invoke(New MethodInvoker(
             Sub()
                 Try
+                    Told.Clear()
                     Using form As New Main()
                         form.Show()
                         test(form)
                     End Using
+                    Assert.Empty(Told)
                 Catch ex As Exception
                     failure = ex
                 End Try
@@ -53,22 +70,12 @@ Public Module Ui
         Loop
     End Sub
 
-    ''' <summary>Runs action and closes each message box it shows; gives their titles.</summary>
+    ''' <summary>Runs action and gives the titles of the message boxes it showed.</summary>
     Public Function MessageBoxes(ByVal action As Action) As List(Of String)
-        Dim titles As New List(Of String)
-        Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler closer.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If f.GetType().Name.Contains("MessageBox") Then
-                        titles.Add(f.Text)
-                        f.Close()
-                    End If
-                Next
-            End Sub
-        closer.Start()
+        Told.Clear()
         action()
-        closer.Dispose()
+        Dim titles As New List(Of String)(Told)
+        Told.Clear()
         Return titles
     End Function
 End Module
