@@ -105,8 +105,8 @@ exec)
 test | program)
     dotnet build "$ROOT/stubs/Arvigo/Arvigo.vbproj"
     dotnet build "$ROOT/tests/ZalsaZa.Tests/ZalsaZa.Tests.vbproj"
-    "$0" up
-    "$0" start
+    bash "$0" up
+    bash "$0" start
     display
     rc=0
     if [ "$1" = test ]; then
@@ -114,7 +114,7 @@ test | program)
     else
         ip netns exec zalsaza-pc mono "$ROOT/src/bin/Debug/net48/ZalsaZa.exe" || rc=$?
     fi
-    "$0" stop
+    bash "$0" stop
     exit $rc
     ;;
 *)

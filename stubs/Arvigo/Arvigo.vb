@@ -47,7 +47,7 @@ Module Arvigo
         Saved = {If(Newer, "00250", "10001"), "0", "0", "0", "0", "0", "0", "10", "77", "0", "50", "48630", "0", "0", "0", "0"}
         For n = 1 To 8
             Values("F" & n) = "010" & n
-            Values("M" & n) = "65535"
+            Values("M" & n) = CStr(60000 + n)
         Next
         For n = 1 To 4
             Values("B" & n) = "020" & n
