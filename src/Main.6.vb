@@ -307,15 +307,23 @@ Connectagain:          Connected = True
             If Connected = True Then
                 client.Close()
             End If
-            Connected = False
-            ControlBox = True
-            MSNetworkSetup.Enabled = True
-            btnSearchArvigo.Enabled = True
-            lbARVIGO.Enabled = True
-            btnConnect.Enabled = True
-            btnIdentify.Enabled = True
-            btnGetDSPIP.Enabled = True
+            ShowDisconnected()
         End If
+    End Sub
+
+    ' Puts the window back as it was before Connect
+    Private Sub ShowDisconnected()
+        Connected = False
+        ActivateButtons()
+        btnGetSettings.Enabled = False
+        btnSendSettings.Enabled = False
+        btnDisconnect.Enabled = False
+        ControlBox = True
+        MSNetworkSetup.Enabled = True
+        lbARVIGO.Enabled = True
+        btnConnect.Enabled = True
+        lbDisconnectInfo1.Visible = False
+        lbDisconnectInfo2.Visible = False
     End Sub
 
     Private Sub TimerConnect_Tick(sender As System.Object, e As System.EventArgs) Handles TimerConnect.Tick, TimerDisconnect.Tick
@@ -366,16 +374,7 @@ Connectagain:          Connected = True
         TimerDisconnect.Enabled = False
         pbProgressBar.Value = 0
         time = 0
-        Connected = False
-        ActivateButtons()
-        btnGetSettings.Enabled = False
-        btnSendSettings.Enabled = False
-        ControlBox = True
-        MSNetworkSetup.Enabled = True
-        lbARVIGO.Enabled = True
-        btnConnect.Enabled = True
-        lbDisconnectInfo1.Visible = False
-        lbDisconnectInfo2.Visible = False
+        ShowDisconnected()
     End Sub
 
     ''' <summary>
