@@ -218,6 +218,24 @@ Partial Public Class Main
         Button1Dir = CStr(cbDirection1.SelectedIndex)
     End Sub
 
+    Private Sub cbDirection2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbDirection2.SelectedIndexChanged
+        Button2Dir = CStr(cbDirection2.SelectedIndex)
+    End Sub
+
+    Private Sub cbDirection3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbDirection3.SelectedIndexChanged
+        Button3Dir = CStr(cbDirection3.SelectedIndex)
+    End Sub
+
+    Private Sub cbDirection4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbDirection4.SelectedIndexChanged
+        Button4Dir = CStr(cbDirection4.SelectedIndex)
+    End Sub
+
+    ' Keeps DSP and Jupiter in step with the chosen series: index 0 Jupiter (DSP "0"), index 1 DSP "1"
+    Private Sub cbBelvirixDSP_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbBelvirixDSP.SelectedIndexChanged
+        DSP = CStr(cbBelvirixDSP.SelectedIndex)
+        Jupiter = (DSP = "0")
+    End Sub
+
     ' dB to Level calculator: -72 dB to +12 dB spread evenly over the max. Level's 0 to 65535
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Calc = CSng(Math.Round((Val(mtbCalc.Text) + 72) * 65535 / 84))

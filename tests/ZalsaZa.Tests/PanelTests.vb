@@ -67,6 +67,7 @@ Public Class OlderUnitSettingsTests
                 Assert.True(form.mtbBtn3ID.Visible)
                 Assert.True(form.cbDirection3.Visible)
                 form.cbDirection1.SelectedIndex = 1
+                form.cbDirection2.SelectedIndex = 1
 
                 Click(form.btnSendSettings, form.BWClientSend)
                 Dim sent = PanelValues(Older)
@@ -76,12 +77,14 @@ Public Class OlderUnitSettingsTests
                 Assert.Equal("0004", sent("B4"))
                 Assert.Equal("0003", sent("L3"))
                 Assert.Equal("1", sent("D1"))
+                Assert.Equal("1", sent("D2"))
 
                 Type(form.mtbF1max, "00001")
                 Click(form.btnGetSettings, form.BWClient)
                 Assert.Equal("60000", form.mtbF1max.Text)
                 Assert.True(form.cbx4.Checked)
                 Assert.Equal(1, form.cbDirection1.SelectedIndex)
+                Assert.Equal(1, form.cbDirection2.SelectedIndex)
                 Click(form.btnDisconnect, form.BWDisconnect)
             End Sub)
     End Sub
@@ -161,6 +164,16 @@ Public Class NewerUnitTests
                 Click(form.btnGetSettings, form.BWClient)
                 Assert.Equal("0777", form.mtbF2CID.Text)
                 Assert.Equal("4321", form.mtbHeartbeat.Text)
+
+                ' The series chosen is the one sent, with the commands that belong to it.
+                form.cbBelvirixDSP.SelectedIndex = 0
+                form.cbDirection3.SelectedIndex = 1
+                Click(form.btnSendSettings, form.BWClientSend)
+                sent = PanelValues(Newer)
+                Assert.Equal("0", sent("DSP"))
+                Assert.Equal("1", sent("D3"))
+                Click(form.btnGetSettings, form.BWClient)
+                Assert.Equal(0, form.cbBelvirixDSP.SelectedIndex)
                 Click(form.btnDisconnect, form.BWDisconnect)
             End Sub)
     End Sub
