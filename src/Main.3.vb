@@ -455,5 +455,6 @@ Partial Public Class Main
                 AppendMaskedTextBoxes(mtbHeartbeat, HeartbeatID)
             End If
         End If
+        Return True
     End Function
 End Class

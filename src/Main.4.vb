@@ -18,7 +18,7 @@ Partial Public Class Main
         ' ConvertandSendUDP with no terminator. When True, the same commands go over tnSocket,
         ' each ending in vbCr and followed by a 300 ms pause.
         If NewZenroDex = False Then
-            HeartbeatID = mtbHeartbeat.Text
+            HeartbeatID = Invoke(New Func(Of String)(Function() mtbHeartbeat.Text))
 
             'set faders ID first
             ConvertandSendUDP(FaderIDCmd & "1" & Fader1)
@@ -105,7 +105,7 @@ Partial Public Class Main
                 Connect(IPArvigo, "250")
             End If
 
-            HeartbeatID = mtbHeartbeat.Text
+            HeartbeatID = Invoke(New Func(Of String)(Function() mtbHeartbeat.Text))
 
             'set faders ID first
 
@@ -401,8 +401,9 @@ Partial Public Class Main
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 ' Selected items get a solid background of RGB(0, 97, 125) drawn over the default
                 ' background.
-                Dim myBrush As Brush = New SolidBrush(Color.FromArgb(0, 97, 125))
-                e.Graphics.FillRectangle(myBrush, e.Bounds)
+                Using myBrush As Brush = New SolidBrush(Color.FromArgb(0, 97, 125))
+                    e.Graphics.FillRectangle(myBrush, e.Bounds)
+                End Using
             End If
 
             ' Draw the text.  

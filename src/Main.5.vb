@@ -258,18 +258,20 @@ Partial Public Class Main
     Private Sub SetupSettings()
         receivePoint = New System.Net.IPEndPoint(IPAddress.Any, 48630)
         client = New UdpClient(48630)
-        ' The order matters: start, open setup, then request all values. Each call pauses 450 ms,
-        ' so the three block for about 1.35 s in all, and answer ends up holding the reply to
-        ' GetAll.
-        ConvertandSendUDP(StartCommunication)
-        ConvertandSendUDP(OpenSetup)
-        ConvertandSendUDP(GetAll)
+        Try
+            ' The order matters: start, open setup, then request all values. Each call pauses 450 ms,
+            ' so the three block for about 1.35 s in all, and answer ends up holding the reply to
+            ' GetAll.
+            ConvertandSendUDP(StartCommunication)
+            ConvertandSendUDP(OpenSetup)
+            ConvertandSendUDP(GetAll)
 
-        Dim splitAnswer As String()
-        ' The reply is split on CR, the same terminator added to outgoing commands.
-        splitAnswer = Split(answer, vbCr, , CompareMethod.Binary)
-
-        client.Close()
+            Dim splitAnswer As String()
+            ' The reply is split on CR, the same terminator added to outgoing commands.
+            splitAnswer = Split(answer, vbCr, , CompareMethod.Binary)
+        Finally
+            client.Close()
+        End Try
 
     End Sub
 
@@ -944,9 +946,10 @@ Partial Public Class Main
 
         If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
             ' The item is selected.
-            Dim myBrush As Brush = New SolidBrush(Color.FromArgb(0, 97, 125))
-            ' Draw the background of the ListBox control for each item.
-            e.Graphics.FillRectangle(myBrush, e.Bounds)
+            Using myBrush As Brush = New SolidBrush(Color.FromArgb(0, 97, 125))
+                ' Draw the background of the ListBox control for each item.
+                e.Graphics.FillRectangle(myBrush, e.Bounds)
+            End Using
         End If
 
         ' Draw the current item text.

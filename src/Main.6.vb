@@ -233,7 +233,7 @@ Partial Public Class Main
                     'Open Sockets
 Connectagain:          Connected = True
                     ' Retry target. Each pass reconnects on port 250 and repeats both commands
-                    ' until the firmware reply is accepted.
+                    ' until the firmware reply is accepted or the connect progress has ended.
                     Connect(IPArvigo, "250")
                     Thread.Sleep(200)
                     'Get FW Version
@@ -276,9 +276,9 @@ Connectagain:          Connected = True
                     ' version.
                     Dim returndata2() As String = returndata.Split(ChrW(13))
                     success = FWVersionAuswerten(returndata2(0))
-                    If success = False Then
-                        ' There is no retry limit. The socket is closed only once the version is
-                        ' accepted.
+                    If success = False And TimerConnect.Enabled Then
+                        ' Retries while the connect progress runs, then the socket is closed and
+                        ' Connect fails.
                         GoTo Connectagain
                     Else
                         tnSocket.Close()
@@ -445,8 +445,8 @@ Connectagain:          Connected = True
                 found = InStr(returndata, "Remote IP Adr: ")
                 If found = 0 Then
                     ' Without the expected label the whole sequence starts over on a new
-                    ' connection. Its result is not used here.
-                    setnewDSPIP()
+                    ' connection, and its result is this call's.
+                    Return setnewDSPIP()
                 Else
                     If IPDSPchanged = False Then
                         ' found is 1-based, so found + 14 is the 0-based index just past the
@@ -584,7 +584,8 @@ Connectagain:          Connected = True
                     Loop
                     found = InStr(returndata, "Remote IP Adr: ")
                     If found = 0 Then
-                        setnewDSPIP()
+                        NewDSPIPnano3 = True
+                        Return setnewDSPIP()
                     Else
                         If IPDSPchanged = False Then
                             IPDSPSetold = returndata.Substring(found + 14, returndata.IndexOf(", P")).Trim
@@ -753,9 +754,9 @@ Connectagain:          Connected = True
                         ' Set before the call so setnewDSPIP skips reading the device's previous
                         ' address.
                         IPDSPchanged = True
-                        setnewDSPIP()
-                        ' After the write, the newly sent address is recorded as the current one.
-                        IPDSPSetold = IPDSP
+                        ' After a write, the newly sent address is recorded as the current one;
+                        ' after a failed one, the next Connect reads the device's address again.
+                        If setnewDSPIP() Then IPDSPSetold = IPDSP Else IPDSPchanged = False
                     Else
                         WrongAdapater = True
                     End If
@@ -780,8 +781,7 @@ Connectagain:          Connected = True
                     If IPArray(2) = IPArvigoArray(2) Then
                         WrongAdapater = False
                         IPDSPchanged = True
-                        setnewDSPIP()
-                        IPDSPSetold = IPDSP
+                        If setnewDSPIP() Then IPDSPSetold = IPDSP Else IPDSPchanged = False
                     Else
                         WrongAdapater = True
                     End If

@@ -575,8 +575,6 @@ Partial Public Class Main
 
         DeactivateButtons() '' de knoppen in het connect frame verdwijnen
 
-        receivePoint = New IPEndPoint(IPAddress.Any, 30718)
-        client = New UdpClient(30718)
         Dim SetNewIP() As Byte
         SetNewIP = {&H0, &H0, &H0, &HFC, &H49, &H50, &H2D, &H53, &H45, &H54, &H55, &H50, &H0, &H0, &H0, &H0, &H0, &H0, &H0, &H0}
         Dim x, y, z, w, AA, BB As Integer
@@ -619,6 +617,10 @@ Partial Public Class Main
         SetNewIP(17) = yy
         SetNewIP(18) = zz
         SetNewIP(19) = ww
+        ' Port 30718 is bound only once the address has been converted, so a conversion that
+        ' throws leaves it free.
+        receivePoint = New IPEndPoint(IPAddress.Any, 30718)
+        client = New UdpClient(30718)
         client.Send(SetNewIP, SetNewIP.Length, "255.255.255.255", 30718)
         Threading.Thread.Sleep(300)
         ' Unary plus sets the value to 5. The 19 steps of 5 below then bring it to 100.

@@ -2,8 +2,8 @@
 ' with mono inside a device's namespace of stubs/lan.sh:
 '     mono Arvigo.exe older|newer ADDRESS [MAC]
 ' The older unit takes the panel's commands over UDP 10001, the newer one over TCP 250. Its MAC is
-' 02:00 and the four bytes of ADDRESS unless given as six hex bytes. Written from what ZalsaZa sends
-' and reads:
+' 02:00 and the four bytes of ADDRESS unless given as six hex bytes. Its firmware reply is the
+' environment's ARVIGO_FIRMWARE where that is set. Written from what ZalsaZa sends and reads:
 '   UDP 30718  search: a 4-byte query gets a 30-byte reply with the MAC in bytes 24 to 29; a
 '              set-address packet whose bytes 14 and 15 match the MAC's last two bytes gives the
 '              address to take in bytes 16 to 19.
@@ -43,7 +43,7 @@ Module Arvigo
         Else
             Mac = New Byte() {2, 0}.Concat(IPAddress.Parse(Address).GetAddressBytes()).ToArray()
         End If
-        Firmware = If(Newer, "ZenroDex3Sym=V2.1", "ZenroDex2Sym=V1.4")
+        Firmware = If(Environment.GetEnvironmentVariable("ARVIGO_FIRMWARE"), If(Newer, "ZenroDex3Sym=V2.1", "ZenroDex2Sym=V1.4"))
         Saved = {If(Newer, "00250", "10001"), "0", "0", "0", "0", "0", "0", "10", "77", "0", "50", "48630", "0", "0", "0", "0"}
         For n = 1 To 8
             Values("F" & n) = "010" & n

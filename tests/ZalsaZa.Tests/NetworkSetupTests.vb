@@ -60,7 +60,7 @@ Public Class NetworkSetupTests
     End Sub
 
     <Fact>
-    Public Sub GetDspIpFromAnArvigoThatStoppedAnsweringGivesTheButtonsBack()
+    Public Sub AnArvigoThatStoppedAnsweringGivesTheButtonsBackAndKeepsItsDspAddress()
         WithMain(
             Sub(form)
                 SearchAndChoose(form, Older)
@@ -68,13 +68,21 @@ Public Class NetworkSetupTests
                 Lan("stop", "arvigo1")
                 Try
                     Click(form.btnGetDSPIP, form.BWGetIPDSP)
+                    Assert.True(form.btnGetDSPIP.Enabled)
+                    Assert.True(form.btnSearchArvigo.Enabled)
+                    Assert.True(form.MSARVIGOSetup.Enabled)
+                    Assert.Equal("", form.tbIPDSPSet.Text)
+                    Type(form.mtbIPDSPNew, "010.077.000.099")
+                    Click(form.btnSetIPDSPnew, form.BWSetDSPIP)
                 Finally
                     Lan("start", "arvigo1")
                 End Try
-                Assert.True(form.btnGetDSPIP.Enabled)
-                Assert.True(form.btnSearchArvigo.Enabled)
-                Assert.True(form.MSARVIGOSetup.Enabled)
-                Assert.Equal("", form.tbIPDSPSet.Text)
+                ' The failed write is not the address given back at Disconnect.
+                Dim held As String = DspAddress(Older)
+                form.MSARVIGOSetup.PerformClick()
+                Click(form.btnConnect, form.BWConnect)
+                Click(form.btnDisconnect, form.BWDisconnect)
+                Assert.Equal(held, DspAddress(Older))
             End Sub)
     End Sub
 End Class

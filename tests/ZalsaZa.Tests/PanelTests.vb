@@ -132,6 +132,25 @@ Public Class NewerUnitTests
     End Sub
 
     <Fact>
+    Public Sub NewerUnitWhoseFirmwareIsNotAcceptedFailsToConnect()
+        Environment.SetEnvironmentVariable("ARVIGO_FIRMWARE", "ZenroDex3Sym")
+        Try
+            Lan("start", "arvigo2")
+            WithMain(
+                Sub(form)
+                    SearchAndChoose(form, Newer)
+                    Dim told = MessageBoxes(Sub() Click(form.btnConnect, form.BWConnect))
+                    Assert.Equal({"No connection!"}, told)
+                    Assert.True(form.btnConnect.Enabled)
+                    Assert.True(form.MSNetworkSetup.Enabled)
+                End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("ARVIGO_FIRMWARE", Nothing)
+            Lan("start", "arvigo2")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NewerUnitGetsAndSendsSettings()
         Lan("start", "arvigo2")
         Dim held = PanelValues(Newer)
