@@ -3,7 +3,8 @@
 '     mono Arvigo.exe older|newer ADDRESS [MAC]
 ' The older unit takes the panel's commands over UDP 10001, the newer one over TCP 250. Its MAC is
 ' 02:00 and the four bytes of ADDRESS unless given as six hex bytes. Its firmware reply is the
-' environment's ARVIGO_FIRMWARE where that is set. Written from what ZalsaZa sends and reads:
+' environment's ARVIGO_FIRMWARE where that is set; where ARVIGO_LATE is set, its console shows the
+' first channel page asked for 1.5 s late. Written from what ZalsaZa sends and reads:
 '   UDP 30718  search: a 4-byte query gets a 30-byte reply with the MAC in bytes 24 to 29; a
 '              set-address packet whose bytes 14 and 15 match the MAC's last two bytes gives the
 '              address to take in bytes 16 to 19.
@@ -34,6 +35,7 @@ Module Arvigo
         "Remote IP Address", "", "", "", "Remote Port", "Channel option 7", "Channel option 8",
         "Channel option 9", "Channel option 10"}
     Private Saved As String()
+    Private Late As Boolean = Environment.GetEnvironmentVariable("ARVIGO_LATE") IsNot Nothing
 
     Sub Main(ByVal args As String())
         Newer = args(0) = "newer"
@@ -160,6 +162,10 @@ Module Arvigo
                     If field = fields.Length Then field = -1
                 ElseIf line = "1" Then
                     field = 0
+                    If Late Then
+                        Late = False
+                        Thread.Sleep(1500)
+                    End If
                     send(vbCrLf & RemoteText(fields) & vbCrLf & Prompt(fields, 0))
                 ElseIf line = "9" Then
                     Saved = fields

@@ -28,6 +28,31 @@ Public Class NetworkSetupTests
     End Sub
 
     <Fact>
+    Public Sub ConsoleThatAnswersLateIsAskedAgainOnANewConnection()
+        Environment.SetEnvironmentVariable("ARVIGO_LATE", "1")
+        Try
+            Lan("start")
+            WithMain(
+                Sub(form)
+                    SearchAndChoose(form, Older)
+                    Click(form.btnConnect, form.BWConnect)
+                    Assert.True(form.btnDisconnect.Enabled)
+                    Assert.Equal(ThisComputer, DspAddress(Older))
+                    Click(form.btnDisconnect, form.BWDisconnect)
+
+                    SearchAndChoose(form, Newer)
+                    form.MSNetworkSetup.PerformClick()
+                    Type(form.mtbIPDSPNew, "010.077.000.023")
+                    Click(form.btnSetIPDSPnew, form.BWSetDSPIP)
+                    Assert.Equal("10.77.0.23", DspAddress(Newer))
+                End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("ARVIGO_LATE", Nothing)
+            Lan("start")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SetArvigoIpGoesToTheChosenStandInOnly()
         Try
             WithMain(
