@@ -711,6 +711,8 @@ Connectagain:          Connected = True
     End Sub
 
     Private Sub mtbIPxPicoNew_KeyUp(sender As Object, e As KeyEventArgs) Handles mtbIPxPicoNew.KeyUp
+        ' An octet above 255, which btnSetxPicoIP_Click can't convert, empties the box.
+        If mtbIPxPicoNew.MaskCompleted AndAlso Split(mtbIPxPicoNew.Text, ".").Any(Function(o) CInt(o) > 255) Then mtbIPxPicoNew.Text = ""
         btnSetxPicoIP.Enabled = mtbIPxPicoNew.MaskCompleted
     End Sub
 

@@ -70,7 +70,7 @@ Public Class NetworkSetupTests
     End Sub
 
     <Fact>
-    Public Sub IncompleteAddressKeepsItsSetButtonDisabled()
+    Public Sub IncompleteOrOutOfRangeAddressKeepsItsSetButtonDisabled()
         WithMain(
             Sub(form)
                 SearchAndChoose(form, Older)
@@ -78,6 +78,8 @@ Public Class NetworkSetupTests
                 Type(form.mtbIPDSPNew, "010.077")
                 Type(form.mtbIPxPicoNew, "010.077.000")
                 Assert.False(form.btnSetIPDSPnew.Enabled)
+                Assert.False(form.btnSetxPicoIP.Enabled)
+                Type(form.mtbIPxPicoNew, "010.077.000.300")
                 Assert.False(form.btnSetxPicoIP.Enabled)
                 Type(form.mtbIPxPicoNew, "010.077.000.011")
                 Assert.True(form.btnSetxPicoIP.Enabled)
