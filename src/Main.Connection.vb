@@ -237,7 +237,7 @@ Connectagain:          Connected = True
                     Connect(IPArvigo, "250")
                     Thread.Sleep(200)
                     'Get FW Version
-                    Command = OpenSetup + ChrW(13)
+                    Command = OpenSetup + vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(300)
@@ -257,7 +257,7 @@ Connectagain:          Connected = True
                         Next
                         returndata = Encoding.ASCII.GetString(inStream)
                     Loop
-                    Command = GetFW + ChrW(13)
+                    Command = GetFW + vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(300)
@@ -274,7 +274,7 @@ Connectagain:          Connected = True
                     Loop
                     ' Only the text before the first carriage return is passed on as the firmware
                     ' version.
-                    Dim returndata2() As String = returndata.Split(ChrW(13))
+                    Dim returndata2() As String = returndata.Split(ControlChars.Cr)
                     success = FWVersionAuswerten(returndata2(0))
                     If success = False And TimerConnect.Enabled Then
                         ' Retries while the connect progress runs, then the socket is closed and
@@ -357,7 +357,7 @@ Connectagain:          Connected = True
             If tnSocket.Connected = False Then
                 Connect(IPArvigo, "250")
             End If
-            Command = CloseSetup + ChrW(13)
+            Command = CloseSetup + vbCr
             SendBytes = Encoding.ASCII.GetBytes(Command)
             tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
             Thread.Sleep(300)
@@ -427,7 +427,7 @@ Connectagain:          Connected = True
             If NewZenroDex = False Then
                 ' Values below are sent in a fixed order, with no check of the prompt text. The
                 ' number of SendCr9999 calls and the order of the sends must stay as they are.
-                Command = "1" & ChrW(13)
+                Command = "1" & vbCr
                 SendBytes = Encoding.ASCII.GetBytes(Command)
                 tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                 Thread.Sleep(1000)
@@ -460,7 +460,7 @@ Connectagain:          Connected = True
                 For i = 1 To 7
                     SendCr9999()
                 Next
-                Command = subSplit(0) & ChrW(13)
+                Command = subSplit(0) & vbCr
                 SendBytes = Encoding.ASCII.GetBytes(Command)
                 tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                 Thread.Sleep(200)
@@ -475,7 +475,7 @@ Connectagain:          Connected = True
                     Next
                     returndata = Encoding.ASCII.GetString(inStream)
                 Loop
-                Command = subSplit(1) & ChrW(13)
+                Command = subSplit(1) & vbCr
                 SendBytes = Encoding.ASCII.GetBytes(Command)
                 tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                 Thread.Sleep(200)
@@ -490,7 +490,7 @@ Connectagain:          Connected = True
                     Next
                     returndata = Encoding.ASCII.GetString(inStream)
                 Loop
-                Command = subSplit(2) & ChrW(13)
+                Command = subSplit(2) & vbCr
                 SendBytes = Encoding.ASCII.GetBytes(Command)
                 tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                 Thread.Sleep(200)
@@ -505,7 +505,7 @@ Connectagain:          Connected = True
                     Next
                     returndata = Encoding.ASCII.GetString(inStream)
                 Loop
-                Command = subSplit(3) & ChrW(13)
+                Command = subSplit(3) & vbCr
                 SendBytes = Encoding.ASCII.GetBytes(Command)
                 tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                 Thread.Sleep(200)
@@ -523,9 +523,9 @@ Connectagain:          Connected = True
                 ' Index 1 sends 48631. Index 0, or no port chosen, sends 48630, the port the
                 ' program listens on.
                 If cbPortNew.SelectedIndex <= 0 Then
-                    Command = "48630" & ChrW(13)
+                    Command = "48630" & vbCr
                 ElseIf cbPortNew.SelectedIndex = 1 Then
-                    Command = "48631" & ChrW(13)
+                    Command = "48631" & vbCr
                 End If
                 SendBytes = Encoding.ASCII.GetBytes(Command)
                 tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
@@ -545,7 +545,7 @@ Connectagain:          Connected = True
                 For i = 1 To 4
                     SendCr9999()
                 Next
-                Command = "9" & ChrW(13)
+                Command = "9" & vbCr
                 SendBytes = Encoding.ASCII.GetBytes(Command)
                 tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                 Thread.Sleep(200)
@@ -567,7 +567,7 @@ Connectagain:          Connected = True
                 ' first, so one request gives one write, and the port is always 48630 here.
                 If NewDSPIPnano3 = True Then
                     NewDSPIPnano3 = False
-                    Command = "1" & ChrW(13)
+                    Command = "1" & vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(1000)
@@ -595,7 +595,7 @@ Connectagain:          Connected = True
                     For i = 1 To 7
                         SendCr9999()
                     Next
-                    Command = subSplit(0) & ChrW(13)
+                    Command = subSplit(0) & vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(200)
@@ -610,7 +610,7 @@ Connectagain:          Connected = True
                         Next
                         returndata = Encoding.ASCII.GetString(inStream)
                     Loop
-                    Command = subSplit(1) & ChrW(13)
+                    Command = subSplit(1) & vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(200)
@@ -625,7 +625,7 @@ Connectagain:          Connected = True
                         Next
                         returndata = Encoding.ASCII.GetString(inStream)
                     Loop
-                    Command = subSplit(2) & ChrW(13)
+                    Command = subSplit(2) & vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(200)
@@ -640,7 +640,7 @@ Connectagain:          Connected = True
                         Next
                         returndata = Encoding.ASCII.GetString(inStream)
                     Loop
-                    Command = subSplit(3) & ChrW(13)
+                    Command = subSplit(3) & vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(200)
@@ -655,7 +655,7 @@ Connectagain:          Connected = True
                         Next
                         returndata = Encoding.ASCII.GetString(inStream)
                     Loop
-                    Command = "48630" & ChrW(13)
+                    Command = "48630" & vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(200)
@@ -674,7 +674,7 @@ Connectagain:          Connected = True
                     For i = 1 To 4
                         SendCr9999()
                     Next
-                    Command = "9" & ChrW(13)
+                    Command = "9" & vbCr
                     SendBytes = Encoding.ASCII.GetBytes(Command)
                     tnSocket.Send(SendBytes, SendBytes.Length, SocketFlags.None)
                     Thread.Sleep(200)

@@ -521,7 +521,7 @@ Partial Public Class Main
             ArvigoAvailable()
         End If
 
-        XpicoDevices = Split(DeviceList, Chr(13))
+        XpicoDevices = Split(DeviceList, vbCr)
         lbARVIGO.Items.AddRange(XpicoDevices)
         ' DeviceList ends with vbCr, so the split leaves an empty last entry. It is selected and
         ' removed here.
