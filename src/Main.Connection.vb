@@ -175,7 +175,6 @@ Partial Public Class Main
     ''' setnewDSPIP for older units, or reconnects on port 250 for newer ones.
     ''' </summary>
     Private Sub BWConnect_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BWConnect.DoWork
-        Dim HostName As String = Dns.GetHostName
         ' The address written into the device as the DSP target is the computer's own address
         ' chosen above.
         IPDSP = IP

@@ -286,8 +286,6 @@ Partial Public Class Main
         Dim k As Integer
         Dim myChars As Char()
         Dim MyAsciiNumbers(100) As Integer
-        Dim sb As Array
-        Dim NumberOrCharacter As Integer
         Dim length As Integer
         Dim LastIndex As Integer
         Dim ConvertBuffer(100) As Byte
@@ -325,10 +323,8 @@ Partial Public Class Main
     ''' </summary>
     Public Sub GetAnswer()
         Dim receiveBytes As [Byte]()
-        Dim RespinseArrived As Boolean = False
         Dim length As Integer
         Dim lastresponse As Integer
-        Dim MyAnswer(5) As String
 
         length = client.Available
         While length > 0

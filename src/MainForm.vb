@@ -510,12 +510,10 @@ Partial Public Class Main
 
         'toon lijst
         If IP_UDP(1) = Nothing Then
-            Dim StringX As String = "No ARVIGO has been found in your Network!"
-            Dim StringY As String = "No ARVIGO found"
             ArvigoFound = False
 
             NoArvigo()
-            MsgBox(StringX, vbCritical, StringY)
+            MsgBox("No ARVIGO has been found in your Network!", vbCritical, "No ARVIGO found")
         Else
             ArvigoFound = True
             ArvigoAvailable()
