@@ -336,7 +336,7 @@ Partial Public Class Main
         End While
 
         If lastresponse = 1 Then
-            answer = UnicodeBytesToString(receiveBytes)
+            answer = AsciiBytesToString(receiveBytes)
             lastresponse = 0
         End If
 
@@ -346,7 +346,7 @@ Partial Public Class Main
     ''' <summary>
     ''' Converts an array of ASCII bytes into a string.
     ''' </summary>
-    Private Function UnicodeBytesToString(ByVal bytes As Byte()) As String
+    Private Function AsciiBytesToString(ByVal bytes As Byte()) As String
         ' Bytes above 127 have no ASCII mapping and are decoded as "?".
         Return Encoding.ASCII.GetString(bytes)
     End Function

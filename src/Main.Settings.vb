@@ -186,18 +186,18 @@ Partial Public Class Main
         ' gives "2". This read is outside the Try, so it throws when "H" is the last character.
         Heartbeat = Settings(33).Substring(Position, 1)
         ' Any value other than "2", "0", "4" or "1" leaves this at its default of False.
-        Dim Heartbeaterror As Boolean
+        Dim HeartbeatOn As Boolean
         If Heartbeat = "2" Then
-            Heartbeaterror = False
+            HeartbeatOn = False
         ElseIf Heartbeat = "0" Then
-            Heartbeaterror = False
+            HeartbeatOn = False
         ElseIf Heartbeat = "4" Then
-            Heartbeaterror = True
+            HeartbeatOn = True
         ElseIf Heartbeat = "1" Then
-            Heartbeaterror = True
+            HeartbeatOn = True
         End If
         Try
-            If Heartbeaterror = True Then
+            If HeartbeatOn = True Then
                 ' NewZenroDex decides where the four-character ID starts: two characters after the
                 ' heartbeat digit when False, or directly after it when True.
                 If NewZenroDex = False Then
@@ -450,7 +450,7 @@ Partial Public Class Main
         ' The heartbeat controls are only updated for processor type "1" with the flag set.
         ' Otherwise they keep their previous state.
         If DSP = "1" Then
-            If Heartbeaterror = True Then
+            If HeartbeatOn = True Then
                 AppendCheckBoxes(cbHeartbeat, True)
                 AppendMaskedTextBoxes(mtbHeartbeat, HeartbeatID)
             End If
