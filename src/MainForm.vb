@@ -449,55 +449,55 @@ Partial Public Class Main
         Do While NrOfBytes > 0
             NrOfDevice = NrOfDevice + 1
             LoopValue = NrOfDevice
-                Dim ByteBuffer As Byte() = client.Receive(receivePoint)
-                ' The first datagram of a search is stored at index 0 without a MAC, and the list
-                ' is built from index 1, so index 0 is never shown.
-                If FirstDevice = True Then
-                    ' The MAC is read from bytes 24 to 29 of each reply. Hex gives one or two
-                    ' digits, e.g. &H0A gives "A", which the padding below turns into "0A".
-                    MAC1(0) = Hex(ByteBuffer(24))
-                    MAC1(1) = Hex(ByteBuffer(25))
-                    MAC1(2) = Hex(ByteBuffer(26))
-                    MAC1(3) = Hex(ByteBuffer(27))
-                    MAC1(4) = Hex(ByteBuffer(28))
-                    MAC1(5) = Hex(ByteBuffer(29))
+            Dim ByteBuffer As Byte() = client.Receive(receivePoint)
+            ' The first datagram of a search is stored at index 0 without a MAC, and the list
+            ' is built from index 1, so index 0 is never shown.
+            If FirstDevice = True Then
+                ' The MAC is read from bytes 24 to 29 of each reply. Hex gives one or two
+                ' digits, e.g. &H0A gives "A", which the padding below turns into "0A".
+                MAC1(0) = Hex(ByteBuffer(24))
+                MAC1(1) = Hex(ByteBuffer(25))
+                MAC1(2) = Hex(ByteBuffer(26))
+                MAC1(3) = Hex(ByteBuffer(27))
+                MAC1(4) = Hex(ByteBuffer(28))
+                MAC1(5) = Hex(ByteBuffer(29))
 
-                    'Add 0 if numberoftekens < 2
-                    If MAC1(1).Length < 2 Then
-                        MAC1(1) = "0" & MAC1(1)
-                    End If
-                    If MAC1(2).Length < 2 Then
-                        MAC1(2) = "0" & MAC1(2)
-                    End If
-                    If MAC1(3).Length < 2 Then
-                        MAC1(3) = "0" & MAC1(3)
-                    End If
-                    If MAC1(4).Length < 2 Then
-                        MAC1(4) = "0" & MAC1(4)
-                    End If
-                    If MAC1(5).Length < 2 Then
-                        MAC1(5) = "0" & MAC1(5)
-                    End If
-                    'Add ":" and store
-                    MAC_UDP(LoopValue) = MAC1(0) & ":" & MAC1(1) & ":" & MAC1(2) & ":" & MAC1(3) & ":" & MAC1(4) & ":" & MAC1(5)
-
+                'Add 0 if numberoftekens < 2
+                If MAC1(1).Length < 2 Then
+                    MAC1(1) = "0" & MAC1(1)
                 End If
+                If MAC1(2).Length < 2 Then
+                    MAC1(2) = "0" & MAC1(2)
+                End If
+                If MAC1(3).Length < 2 Then
+                    MAC1(3) = "0" & MAC1(3)
+                End If
+                If MAC1(4).Length < 2 Then
+                    MAC1(4) = "0" & MAC1(4)
+                End If
+                If MAC1(5).Length < 2 Then
+                    MAC1(5) = "0" & MAC1(5)
+                End If
+                'Add ":" and store
+                MAC_UDP(LoopValue) = MAC1(0) & ":" & MAC1(1) & ":" & MAC1(2) & ":" & MAC1(3) & ":" & MAC1(4) & ":" & MAC1(5)
 
-                ' get IP_ZenroDex: 
-                IP_UDP(LoopValue) = receivePoint.ToString
-                ' receivePoint.ToString gives "address:port", and the address is the part before
-                ' the colon.
-                IP_Part = Split(IP_UDP(LoopValue), ":")
-                IP_UDP(LoopValue) = IP_Part(0)
+            End If
 
-                'Add spaces
-                Dim CPChar As Integer = IP_UDP(LoopValue).Length
-                While CPChar < 17
-                    IP_UDP(LoopValue) = IP_UDP(LoopValue) & " "
-                    CPChar = IP_UDP(LoopValue).Length
-                End While
-                NrOfBytes = client.Available
-                FirstDevice = True
+            ' get IP_ZenroDex: 
+            IP_UDP(LoopValue) = receivePoint.ToString
+            ' receivePoint.ToString gives "address:port", and the address is the part before
+            ' the colon.
+            IP_Part = Split(IP_UDP(LoopValue), ":")
+            IP_UDP(LoopValue) = IP_Part(0)
+
+            'Add spaces
+            Dim CPChar As Integer = IP_UDP(LoopValue).Length
+            While CPChar < 17
+                IP_UDP(LoopValue) = IP_UDP(LoopValue) & " "
+                CPChar = IP_UDP(LoopValue).Length
+            End While
+            NrOfBytes = client.Available
+            FirstDevice = True
         Loop
 
         'Verzamel IP plus MAC in lijst 
